@@ -1,0 +1,9 @@
+Imports System.Management
+Module ModPCAndRegcode
+
+    ''' <summary>
+    ''' Path of the Jet database file that every connection in ModDataBase opens.
+    ''' </summary>
+    Public gstrDataFileName As String = ""
+
+End Module

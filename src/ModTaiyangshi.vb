@@ -1,0 +1,8 @@
+Imports System.Data.OleDb
+Module ModTaiyangshi
+    ''' <summary>
+    ''' Solar year, month and day that TurnNongLitoGongli produces from a lunar date.
+    ''' </summary>
+    Public GBJyear, GBJMonth, GBJDay As Short
+
+End Module

@@ -1,0 +1,5 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+#Region "Windows 窗体设计器生成的代码 "
+#End Region
+End Class
