@@ -1,17 +1,6 @@
 Partial Module Module2
 
     '****************************四柱神煞    查询四柱各神煞
-    Public gTjg As Short
-    Public gTdg As Short
-    Public gYdg As Short
-    Public gWchg As Short
-    Public gKgg As Short
-    Public gYm, gHg, gJx, gLsh, gYr, gKw As Short
-    Public gXch, gSqg, gGyg, gXt, gCg, gJsh As Short
-    Public gTy, gTsh, gHl, gTx, gTl, gDw As Short
-    Public gJsha, gZsh, gGsh, gJosh As Short
-    Public gGch, gGx, GWSH, gYch As Short
-    Public gShb, gGlsh, gYy, gSf, gSm, gDk, gPm As Short
 
 
     ''' <summary>

@@ -3,18 +3,6 @@ Option Strict Off
 Option Explicit On
 Imports VB = Microsoft.VisualBasic
 Partial Module Module2
-    Public gbTjg() As Boolean
-    Public gbTdg() As Boolean
-    Public gbYdg() As Boolean
-    Public gbWchg() As Boolean
-    Public gbKgg() As Boolean
-    Public gbYm() As Boolean
-    Public gbHg() As Boolean
-    Public gbJx() As Boolean
-    Public gbLsh() As Boolean
-    Public gbYr() As Boolean
-    Public gbKw() As Boolean
-    Public gbXch() As Boolean
 
     Public Sub LiunianShensha()
         Dim j As Short

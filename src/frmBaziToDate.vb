@@ -388,11 +388,11 @@ Friend Class frmBaziToDate
                     Dim iYear, iMonth, iDay As Short
                     iYear = Year(TempDate)
                     iMonth = Month(TempDate)
-                    iDay = Day(TempDate)
+                    iDay = Microsoft.VisualBasic.DateAndTime.Day(TempDate)
                     If (riganzhiBZto(iYear, iMonth, iDay) = sizhu(3)) Then
                         intNYR(Ni, 1) = Year(TempDate)
                         intNYR(Ni, 2) = Month(TempDate)
-                        intNYR(Ni, 3) = Day(TempDate)
+                        intNYR(Ni, 3) = Microsoft.VisualBasic.DateAndTime.Day(TempDate)
                     End If
 
                 Next Ri

@@ -10,9 +10,6 @@ Partial Friend Class frmMain
 
     Private Sub frmMain_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         On Error Resume Next
-        System.Windows.Forms.Application.EnableVisualStyles()
-        System.Windows.Forms.Application.SetCompatibleTextRenderingDefault(False)
-        System.Windows.Forms.Application.Run(New frmMain)
 
         Dim strToday, strOKtoday, strEndtime As Date
 
@@ -28,7 +25,7 @@ Partial Friend Class frmMain
         strCurrentDirectory = Directory.GetCurrentDirectory
 
         Dim Vstrstarpass As String, month1 As Short, day1 As Short, hour1 As Short, minu1 As Short
-        Vstrstarpass = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\ObvelorSoft .net\PaiBazi737", "StartPass", "")
+        Vstrstarpass = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\CyroNex .net\PaiBazi737", "StartPass", "")
         If Vstrstarpass = "" Then
             Me.mnu_SetPass.Text = "设置启动密码(&D)"
         End If
@@ -81,7 +78,7 @@ Partial Friend Class frmMain
         Call funcGetPcCode()
         If String.IsNullOrEmpty(gstrPCNumber) Then gstrPCNumber = "93421-31212-51260-40738"
 
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\ObvelorSoft .net\PaiBazi737", "PCNB", gstrPCNumber)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\CyroNex .net\PaiBazi737", "PCNB", gstrPCNumber)
         Err.Clear()
 
         paibaziOk = False
@@ -108,11 +105,11 @@ Partial Friend Class frmMain
         If RegInfoFlag = True Then
         Else
             '如果未注册::::::::::::: 
-            sDateUse = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\ObvelorSoft .net\PaiBazi737", "YourDate", "")
+            sDateUse = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\CyroNex .net\PaiBazi737", "YourDate", "")
             If sDateUse = "" Then
                 '第一次运行此程序，记录安装时的日期
-                My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\ObvelorSoft .net\PaiBazi737", "YourDate", CStr(strToday))
-                My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\ObvelorSoft .net\PaiBazi737", "Year", "1995")
+                My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\CyroNex .net\PaiBazi737", "YourDate", CStr(strToday))
+                My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\CyroNex .net\PaiBazi737", "Year", "1995")
             End If
             If sDateUse <> "" Then
                 strEndtime = CDate(sDateUse)

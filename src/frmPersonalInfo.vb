@@ -34,7 +34,7 @@ Friend Class frmPersonalInfo
         Err.Clear()
         ' A path ending in a backslash, such as a drive root, already has its separator, so adding
         ' another would double it.
-        If Right(My.Application.Info.DirectoryPath, 1) = "\" Then
+        If Microsoft.VisualBasic.Strings.Right(My.Application.Info.DirectoryPath, 1) = "\" Then
             FileOpen(1, My.Application.Info.DirectoryPath + "Info.txt", OpenMode.Output)
         Else
             FileOpen(1, My.Application.Info.DirectoryPath + "\" + "Info.txt", OpenMode.Output)

@@ -3,6 +3,9 @@ Option Explicit On
 
 Friend Class frmRgzh
   Inherits System.Windows.Forms.Form
+  '本月各日的日干支、本月天数、1日是星期几（1 为星期一）
+  Dim StrRiGanZhi(31) As String
+  Dim IntMonthDays, intWeekday As Short
 
   Private Sub cmdExit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdExit.Click
     Me.Close()
