@@ -252,24 +252,24 @@ Partial Friend Class frmMain
             strWangshuai(i) = tiangan_diwang(BaZi(5), BaZi(i * 2 + 2))
         Next i
         If gbRdbBaZiDayunHengPai And Not gbRdbBaZiDayunShuZY And Not gbRdbBaZiDayunShuYZ Then
-            sb.Append("　　　　　　" & String.Join("", Array.ConvertAll(strZhuming, Function(s) s & "　　")) & vbCrLf)
-            sb.Append("八字：　　　" & BaZi(1) & BaZi(2) & "　　" & BaZi(3) & BaZi(4) & "　　" & BaZi(5) & BaZi(6) & "　　" & BaZi(7) & BaZi(8) & vbCrLf)
-            sb.Append("十神：　　　" & String.Join("　　", strShishenG) & vbCrLf)
-            sb.Append("藏干：　　　" & String.Join("", Array.ConvertAll(strCanggan, Function(s) Lie(s, 4))) & vbCrLf)
-            sb.Append("四支旺衰：　" & String.Join("", Array.ConvertAll(strWangshuai, Function(s) Lie(s, 4))) & vbCrLf)
+            sb.Append("　　　　　　" & String.Join("", Array.ConvertAll(strZhuming, Function(s) s & New String("　"c, 5))) & vbCrLf)
+            sb.Append("八字：　　　" & String.Join(New String("　"c, 5), gsSizhu, 1, 4) & vbCrLf)
+            sb.Append("十神：　　　" & String.Join("", Array.ConvertAll(strShishenG, Function(s) Lie(s, 7))).TrimEnd("　"c) & vbCrLf)
+            sb.Append("藏干：　　　" & String.Join("", Array.ConvertAll(strCanggan, Function(s) Lie(s, 7))) & vbCrLf)
+            sb.Append("四支旺衰：　" & String.Join("", Array.ConvertAll(strWangshuai, Function(s) Lie(s, 7))) & vbCrLf)
         Else
-            sb.Append("　　　　　　" & LieHang(strZhuming, intShunxu, 4) & vbCrLf)
-            sb.Append("十神：　　　" & LieHang(strShishenG, intShunxu, 4) & vbCrLf)
+            sb.Append("　　　　　　" & LieHang(strZhuming, intShunxu, 7) & vbCrLf)
+            sb.Append("十神：　　　" & LieHang(strShishenG, intShunxu, 7) & vbCrLf)
             For i = 0 To 3
                 strZhi(i) = BaZi(i * 2 + 1)
             Next i
-            sb.Append("八字：　　　" & LieHang(strZhi, intShunxu, 4) & vbCrLf)
+            sb.Append("八字：　　　" & LieHang(strZhi, intShunxu, 7) & vbCrLf)
             For i = 0 To 3
                 strZhi(i) = BaZi(i * 2 + 2)
             Next i
-            sb.Append("　　　　　　" & LieHang(strZhi, intShunxu, 4) & vbCrLf)
-            sb.Append("藏干：　　　" & LieHang(strCanggan, intShunxu, 4) & vbCrLf)
-            sb.Append("四支旺衰：　" & LieHang(strWangshuai, intShunxu, 4) & vbCrLf)
+            sb.Append("　　　　　　" & LieHang(strZhi, intShunxu, 7) & vbCrLf)
+            sb.Append("藏干：　　　" & LieHang(strCanggan, intShunxu, 7) & vbCrLf)
+            sb.Append("四支旺衰：　" & LieHang(strWangshuai, intShunxu, 7) & vbCrLf)
         End If
         sb.Append("胎元：" & Taiyuan(0) & Taiyuan(1) & "　　命宫：" & minggong(0) & minggong(1) & "　　空亡：" & Strkongwang(BaZi(5) & BaZi(6)) & vbCrLf & vbCrLf)
 
@@ -284,17 +284,17 @@ Partial Friend Class frmMain
             strDyCanggan(i) = ZhiCanggan(strDyZhi(i))
         Next i
         If gbRdbBaZiDayunHengPai And Not gbRdbBaZiDayunShuZY And Not gbRdbBaZiDayunShuYZ Then
-            sb.Append("大运：　　 " & String.Join("　　", dayun, 0, 8) & vbCrLf)
-            sb.Append("十神：　　 " & String.Join("　　", strDyShishen) & vbCrLf)
-            sb.Append("运支旺衰： " & String.Join("", Array.ConvertAll(strDyWangshuai, Function(s) Lie(s, 4))) & vbCrLf)
-            sb.Append("交运年：　 " & String.Join("", Array.ConvertAll(strDyNian, Function(s) Lie(s, 4))) & vbCrLf)
+            sb.Append("大运：　　 " & String.Join("　　　", dayun, 0, 8) & vbCrLf)
+            sb.Append("十神：　　 " & String.Join("", Array.ConvertAll(strDyShishen, Function(s) Lie(s, 5))) & vbCrLf)
+            sb.Append("运支旺衰： " & String.Join("", Array.ConvertAll(strDyWangshuai, Function(s) Lie(s, 5))) & vbCrLf)
+            sb.Append("交运年：　 " & String.Join("", Array.ConvertAll(strDyNian, Function(s) Lie(s, 5))) & vbCrLf)
         Else
-            sb.Append("大运：　　 " & LieHang(strDyGan, intDyShunxu, 4) & vbCrLf)
-            sb.Append("　　　　　 " & LieHang(strDyZhi, intDyShunxu, 4) & vbCrLf)
-            sb.Append("十神：　　 " & LieHang(strDyShishen, intDyShunxu, 4) & vbCrLf)
-            sb.Append("藏干：　　 " & LieHang(strDyCanggan, intDyShunxu, 4) & vbCrLf)
-            sb.Append("运支旺衰： " & LieHang(strDyWangshuai, intDyShunxu, 4) & vbCrLf)
-            sb.Append("交运年：　 " & LieHang(strDyNian, intDyShunxu, 4) & vbCrLf)
+            sb.Append("大运：　　 " & LieHang(strDyGan, intDyShunxu, 5) & vbCrLf)
+            sb.Append("　　　　　 " & LieHang(strDyZhi, intDyShunxu, 5) & vbCrLf)
+            sb.Append("十神：　　 " & LieHang(strDyShishen, intDyShunxu, 5) & vbCrLf)
+            sb.Append("藏干：　　 " & LieHang(strDyCanggan, intDyShunxu, 5) & vbCrLf)
+            sb.Append("运支旺衰： " & LieHang(strDyWangshuai, intDyShunxu, 5) & vbCrLf)
+            sb.Append("交运年：　 " & LieHang(strDyNian, intDyShunxu, 5) & vbCrLf)
         End If
         sb.Append(strQiyun & vbCrLf)
 
@@ -421,7 +421,7 @@ Partial Friend Class frmMain
         For Each i As Short In intShunxu
             strHang &= Lie(strXiang(i), intKuan)
         Next
-        Return strHang
+        Return strHang.TrimEnd("　"c)
     End Function
 
     Private Function Lie(ByVal s As String, ByVal intKuan As Integer) As String
