@@ -284,17 +284,17 @@ Partial Friend Class frmMain
             strDyCanggan(i) = ZhiCanggan(strDyZhi(i))
         Next i
         If gbRdbBaZiDayunHengPai And Not gbRdbBaZiDayunShuZY And Not gbRdbBaZiDayunShuYZ Then
-            sb.Append("大运：　　 " & String.Join("　　　", dayun, 0, 8) & vbCrLf)
-            sb.Append("十神：　　 " & String.Join("", Array.ConvertAll(strDyShishen, Function(s) Lie(s, 5))) & vbCrLf)
-            sb.Append("运支旺衰： " & String.Join("", Array.ConvertAll(strDyWangshuai, Function(s) Lie(s, 5))) & vbCrLf)
-            sb.Append("交运年：　 " & String.Join("", Array.ConvertAll(strDyNian, Function(s) Lie(s, 5))) & vbCrLf)
+            sb.Append("大运：　　 " & String.Join("　　", dayun, 0, 8) & vbCrLf)
+            sb.Append("十神：　　 " & String.Join("", Array.ConvertAll(strDyShishen, Function(s) Lie(s, 4))) & vbCrLf)
+            sb.Append("运支旺衰： " & String.Join("", Array.ConvertAll(strDyWangshuai, Function(s) Lie(s, 4))) & vbCrLf)
+            sb.Append("交运年：　 " & String.Join("", Array.ConvertAll(strDyNian, Function(s) Lie(s, 4))) & vbCrLf)
         Else
-            sb.Append("大运：　　 " & LieHang(strDyGan, intDyShunxu, 5) & vbCrLf)
-            sb.Append("　　　　　 " & LieHang(strDyZhi, intDyShunxu, 5) & vbCrLf)
-            sb.Append("十神：　　 " & LieHang(strDyShishen, intDyShunxu, 5) & vbCrLf)
-            sb.Append("藏干：　　 " & LieHang(strDyCanggan, intDyShunxu, 5) & vbCrLf)
-            sb.Append("运支旺衰： " & LieHang(strDyWangshuai, intDyShunxu, 5) & vbCrLf)
-            sb.Append("交运年：　 " & LieHang(strDyNian, intDyShunxu, 5) & vbCrLf)
+            sb.Append("大运：　　 " & LieHang(strDyGan, intDyShunxu, 4) & vbCrLf)
+            sb.Append("　　　　　 " & LieHang(strDyZhi, intDyShunxu, 4) & vbCrLf)
+            sb.Append("十神：　　 " & LieHang(strDyShishen, intDyShunxu, 4) & vbCrLf)
+            sb.Append("藏干：　　 " & LieHang(strDyCanggan, intDyShunxu, 4) & vbCrLf)
+            sb.Append("运支旺衰： " & LieHang(strDyWangshuai, intDyShunxu, 4) & vbCrLf)
+            sb.Append("交运年：　 " & LieHang(strDyNian, intDyShunxu, 4) & vbCrLf)
         End If
         sb.Append(strQiyun & vbCrLf)
 

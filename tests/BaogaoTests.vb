@@ -35,11 +35,11 @@ Public Class BaogaoTests
         gbRdbBaZiDayunShuZY = False : gbRdbBaZiDayunHengPai = True
         Paipan(f, "张三", 1990, 5, 20, 10, 30, True)
         StringAssert.Contains("八字：　　　庚午　　　　　辛巳　　　　　乙酉　　　　　辛巳", f.RtbPrintCtrl1.Text)
-        StringAssert.Contains("大运：　　 壬午　　　癸未", f.RtbPrintCtrl1.Text)
+        StringAssert.Contains("大运：　　 壬午　　癸未", f.RtbPrintCtrl1.Text)
         gbRdbBaZiDayunHengPai = False : gbRdbBaZiDayunShuYZ = True
         Paipan(f, "张三", 1990, 5, 20, 10, 30, True)
         StringAssert.Contains("八字：　　　辛　　　　　　乙　　　　　　辛　　　　　　庚", f.RtbPrintCtrl1.Text)
-        StringAssert.Contains("大运：　　 己　　　　戊　　　　丁", f.RtbPrintCtrl1.Text)
+        StringAssert.Contains("大运：　　 己　　　戊　　　丁", f.RtbPrintCtrl1.Text)
         Assert.AreEqual(System.Drawing.Color.Red, YanseZai("大运：　　 "))
     End Sub
 

@@ -42,6 +42,14 @@ Public Class PaipanTests
         End Using
     End Sub
 
+    <Test> Public Sub Shuji_TianganDizhi()
+        f.Menu_tiangandizhi.PerformClick()
+        Dim win As frmNewWindow = Application.OpenForms.OfType(Of frmNewWindow)().Last()
+        Assert.AreEqual("天干地支", win.Text)
+        StringAssert.Contains("十天干", win.RichTextBox1.Text)
+        win.Close()
+    End Sub
+
     <Test> Public Sub Paipan_Yangli_Nan()
         Paipan(f, "张三", 1990, 5, 20, 10, 30, True)
         Assert.AreEqual("庚午 辛巳 乙酉 辛巳", Sizhu())
