@@ -45,9 +45,8 @@ Public Class frmClient
         Dim i As Short = 0
         Dim j As Short = 0
         Try
-            ' FocusedItem.ToString gives "ListViewItem: {text}"; getListitem keeps the braced
-            ' text. With nothing focused this throws, and the catch reports no selection.
-            listitem = getListitem(CStr(Me.ListView1.FocusedItem.ToString))
+            ' 直接用 Text（Mono 的 ToString 不带花括号，getListitem 取不出）；没有焦点项时出错，由 Catch 提示没有选择。
+            listitem = Me.ListView1.FocusedItem.Text
             ' The name ends at the full-width colon "：". Without one the name is empty and the
             ' whole text is treated as birth data.
             j = InStr(listitem, "：", CompareMethod.Text)
@@ -91,8 +90,8 @@ Public Class frmClient
             frmMain.Activate()
             frmMain.cmdOk.Focus()
             frmMain.Refresh()
-            ' With cmdOk focused, Enter presses it to run the calculation.
-            SendKeys.Send("{ENTER}")
+            ' 按“执行”排盘（Mono 下 SendKeys 发的 Enter 到不了 frmMain 的 cmdOk）
+            frmMain.cmdOk.PerformClick()
         Catch ex As Exception
             MsgBox("您还没有选择一条数据。")
         End Try
@@ -130,7 +129,7 @@ Public Class frmClient
         delta = Me.ListView1.Items.Count
         If delta > 0 Then
             For i = 0 To delta - 1
-                strClients = strClients & getListitem(CStr(Me.ListView1.Items(i).ToString)) & "|"
+                strClients = strClients & Me.ListView1.Items(i).Text & "|"
             Next
             ' Drops the trailing "|". An empty list saves the sample record instead, so the file
             ' is never empty.

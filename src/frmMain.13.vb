@@ -438,7 +438,7 @@ Partial Class frmMain
             For i = 0 To wenjianshu - 1 '得到大类为daleiname的文件数组 且数量为n
                 ' The last part after "\" is the bare file name, e.g. "C:\x\A.B.rtf" gives
                 ' "A.B.rtf".
-                an = Split(My.Computer.FileSystem.GetFiles(KEHUJILUWENJIANJIA)(i), "\", , CompareMethod.Text)
+                an = Split(Replace(My.Computer.FileSystem.GetFiles(KEHUJILUWENJIANJIA)(i), "/", "\"), "\", , CompareMethod.Text) 'Mono 下列出的路径用“/”分隔，先统一成“\”
                 ' "A.B.rtf" splits into {"A", "B", "rtf"}. bn(0) is the category and bn(1) the
                 ' client.
                 bn = Split(an(an.Length - 1), ".", , CompareMethod.Text)

@@ -111,7 +111,7 @@ Partial Friend Class frmMain
                 Dim stroldfile(2000) As String '保存所有旧文件名。
                 Dim strnewfile(2000) As String '保存所有新文件名。
                 For intj = 0 To intWenjianshu - 1
-                    Dim strlist() As String = Split(My.Computer.FileSystem.GetFiles(KEHUJILUWENJIANJIA)(intj), "\")
+                    Dim strlist() As String = Split(Replace(My.Computer.FileSystem.GetFiles(KEHUJILUWENJIANJIA)(intj), "/", "\"), "\") 'Mono 下列出的路径用“/”分隔，先统一成“\”
                     ' "Category.Name.rtf" splits into Category, Name and rtf.
                     Dim strlls() As String = Split(strlist(strlist.Length - 1), ".")
                     If strold = strlls(0) Then

@@ -323,6 +323,7 @@ Partial Friend Class frmMain
 
 	Public Sub mnu_Set_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnu_Set.Click
 		frmFujiaxinxi.ShowDialog()
+		Call GetFujiaxinxi() '对话框写入注册表的新设置，下一次排盘就用
 	End Sub
 
 	Public Sub Menu_ToolOpen_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Menu_ToolOpen.Click
