@@ -298,6 +298,18 @@ Module Module1
         File.WriteAllText(clientfilepath, strAll & IIf(strAll = "", "", "|") & strJilu, System.Text.Encoding.Default)
     End Sub
 
+    '检查记录树的目录名或记录名，合格返回 ""，否则返回提示文字。
+    '‘.’是 TreeView 的路径分隔符，也是‘目录.客户.rtf’文件名里的分隔符；‘1’在 Jiedian.dat 里是一个目录的结束标记。
+    Public Function funcMingchengCuowu(ByVal strName As String) As String
+        If strName = "" Then Return "名称不能为空，请输入名称。"
+        If InStr(strName, ".") > 0 Then Return "名称里不能有‘.’，请重新输入。"
+        For Each chrFeifa As Char In "\/:*?""<>|"
+            If InStr(strName, chrFeifa) > 0 Then Return "名称里不能有 \ / : * ? "" < > | 这些字符，请重新输入。"
+        Next
+        If strName = "1" Then Return "不能用‘1’作名称，请重新输入。"
+        Return ""
+    End Function
+
     '验证注册码：与下次启动时 RegData.FuncReadRegFile 的检查相同
     Public Function yanzheng(ByVal jqm As String, ByVal zcm As String) As Boolean
         Try

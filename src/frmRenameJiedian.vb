@@ -42,28 +42,4 @@ Public Class frmRenameJiedian
         Me.Close() 'gintCancelRename 保持 0。
     End Sub
 
-    '******************************************************************
-    '检查新名称，合格返回 ""，否则返回提示文字（规则和 frmTianjiagenjd 相同）。
-    '‘.’是 TreeView 的路径分隔符，也是‘目录.客户.rtf’文件名里的分隔符；
-    '‘1’在 Jiedian.dat 里是一个目录的结束标记，都不能用作名称。
-    '******************************************************************
-    Private Function funcMingchengCuowu(ByVal strName As String) As String
-        Dim strFeifa As String = "\/:*?""<>|" '文件名里不能有的字符。
-        Dim i As Integer
-        If strName = "" Then
-            Return "名称不能为空，请输入名称。"
-        End If
-        If InStr(strName, ".") > 0 Then
-            Return "名称里不能有‘.’，请重新输入。"
-        End If
-        For i = 1 To Len(strFeifa)
-            If InStr(strName, Mid(strFeifa, i, 1)) > 0 Then
-                Return "名称里不能有 \ / : * ? "" < > | 这些字符，请重新输入。"
-            End If
-        Next
-        If strName = "1" Then
-            Return "不能用‘1’作名称，请重新输入。"
-        End If
-        Return ""
-    End Function
 End Class
