@@ -68,6 +68,21 @@ Public Class PaipanTests
         Assert.AreEqual({"乙亥", "甲戌"}, dayun.Take(2).ToArray())
     End Sub
 
+    <Test> Public Sub Paipan_ZishiSuanCiri()
+        Paipan(f, "王五", 2000, 1, 1, 23, 30, True)
+        Assert.AreEqual("己卯 丙子 己未 甲子", Sizhu())
+        Assert.AreEqual(26, NDay)
+    End Sub
+
+    <Test> Public Sub Paipan_RiqiBudui()
+        Paipan(f, "王五", 2000, 1, 1, 12, 0, True)
+        Using d As New Duihua()
+            Paipan(f, "王五", 2023, 2, 30, 12, 0, True)
+            Assert.IsTrue(d.Xiaoxi.Any(Function(s) s.Contains("日期不对")))
+        End Using
+        Assert.AreEqual("己卯 丙子 戊午 戊午", Sizhu())
+    End Sub
+
     <Test> Public Sub Paipan_Yinli()
         Paipan(f, "张三", 1990, 4, 26, 10, 30, True, bYinli:=True)
         Assert.AreEqual("庚午 辛巳 乙酉 辛巳", Sizhu())
