@@ -393,14 +393,14 @@ Partial Friend Class frmMain
         For i = 1 To 9
             sb.Append(If(i = 1, "运前　", dayun(Math.Max(i - 2, 0)) & "运　"))
             For j = 1 To 10
-                If strarrNian(i, j) <> "" Then sb.Append(Lie(strarrNian(i, j) & gstrarrGanzhi(i, j), 7))
+                If Trim(strarrNian(i, j)) <> "" And strarrNian(i, j) <> "　　" Then sb.Append(Lie(strarrNian(i, j) & gstrarrGanzhi(i, j), 7))
             Next j
             sb.Append(vbCrLf)
         Next i
 
         '婚姻、楼层、配婚、桃花、文昌、方位、男女孩、卦运
         Long_GetAll()
-        sb.Append(vbCrLf & IIf(gbRdbBaZiDayunHengPai, gstrHunYinYunShi, gstrHunYinYunShi_Shupai & gstrHunYinYunShi) & vbCrLf)
+        sb.Append(vbCrLf & "婚姻运势（依大运）：" & gstrHunYinYunShi & vbCrLf)
         For Each strDuan As String In New String() {gstrLouCeng, gstrPeiHun, gstrTaohua, gstrWenchang, gstrFangWei, gstrNanNvHai, gstrGuaYouNian}
             If strDuan <> "" Then sb.Append(strDuan & vbCrLf)
         Next
