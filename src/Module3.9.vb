@@ -46,8 +46,8 @@ Partial Module Module3
         Dim r As Short
         ' Mod keeps the sign of the dividend, so years before 1863 give a negative r.
         r = (n - 1864 + 1) Mod 60
-        If r = 0 Then
-            r = 60
+        If r <= 0 Then
+            r = r + 60
         End If
         Return (ArrLiuShiJiaZi(r))
     End Function

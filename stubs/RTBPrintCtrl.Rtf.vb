@@ -1,5 +1,5 @@
 ' 替身（stand-in）RTBPrintCtrl 的一部分：Mono 的 RichTextBox 把 127 以上的字符写成 \'XXXX（十六进制位数不定），
-' 这不是合法的 RTF，读回时成了乱码。这里把它们改写成 RTF 的 \uN? 形式，保存的 .rtf 才能读回。
+' 这不是合法的 RTF，读回时成了乱码。这里把它们改写成 RTF 的 \uN? 形式，保存的 .rtf 才能读回；存 .txt 时用 UTF-8。
 Imports System.IO
 Imports System.Text
 
@@ -19,6 +19,9 @@ Namespace Global.RTBPrintCtrl.RTBPrintCtrl
         Public Shadows Sub SaveFile(ByVal path As String, ByVal fileType As RichTextBoxStreamType)
             If fileType = RichTextBoxStreamType.RichText Then
                 File.WriteAllText(path, XiuzhengRtf(MyBase.Rtf, Me.Text), Encoding.ASCII)
+            ElseIf fileType = RichTextBoxStreamType.PlainText Then
+                'Mono 存纯文本时把汉字写成“?”，这里用 UTF-8 存
+                File.WriteAllText(path, Me.Text, Encoding.UTF8)
             Else
                 MyBase.SaveFile(path, fileType)
             End If

@@ -26,6 +26,18 @@ Namespace Global.RTBPrintCtrl.RTBPrintCtrl
             Return charFrom + intFitted
         End Function
 
+        '复制、剪切：Mono 放进剪贴板的 RTF 把汉字写坏了（粘贴出来是乱码），换成改好的 SelectedRtf 和纯文本。
+        Public Shadows Sub Copy()
+            Dim objShuju As New DataObject(DataFormats.Rtf, Me.SelectedRtf)
+            objShuju.SetData(DataFormats.UnicodeText, Me.SelectedText)
+            Clipboard.SetDataObject(objShuju)
+        End Sub
+
+        Public Shadows Sub Cut()
+            Me.Copy()
+            Me.SelectedText = ""
+        End Sub
+
     End Class
 
 End Namespace
