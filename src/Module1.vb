@@ -122,23 +122,17 @@ Module Module1
 
     '甲=1 … 癸=10，不是天干时为 0
     Public Function IntTiganshu(ByVal gan As String) As Short
-        Dim i As Short = CShort(Array.IndexOf(ArrTiangan, gan, 1))
-        If i < 0 Then i = 0
-        Return i
+        Return CShort(Math.Max(Array.IndexOf(ArrTiangan, gan, 1), 0))
     End Function
 
     '子=1 … 亥=12，不是地支时为 0
     Public Function IntDiZhishu(ByVal zhi As String) As Short
-        Dim i As Short = CShort(Array.IndexOf(ArrDizhi, zhi, 1))
-        If i < 0 Then i = 0
-        Return i
+        Return CShort(Math.Max(Array.IndexOf(ArrDizhi, zhi, 1), 0))
     End Function
 
     '甲子=1 … 癸亥=60，不是六十甲子时为 0
     Public Function IntHjzshu(ByVal ganzhi As String) As Short
-        Dim i As Short = CShort(Array.IndexOf(ArrLiuShiJiaZi, ganzhi, 1))
-        If i < 0 Then i = 0
-        Return i
+        Return CShort(Math.Max(Array.IndexOf(ArrLiuShiJiaZi, ganzhi, 1), 0))
     End Function
 
     '男=1，女=0
@@ -188,14 +182,13 @@ Module Module1
 
     '日柱 BaZi(5,6) 与时柱 BaZi(7,8)；23 点不分夜子时时算作次日
     Public Sub riganzhi(ByVal y As Short, ByVal m As Short, ByVal d As Short, ByVal h As Short)
-        Dim dtRi As New Date(y, m, d)
-        Dim dtCi As Date = dtRi.AddDays(1)
-        If h = 23 And FujiaYezishi = False Then dtRi = dtCi
-        Dim strRi As String = frmBaziToDate.riganzhiBZto(CShort(dtRi.Year), CShort(dtRi.Month), CShort(dtRi.Day))
+        Dim dtCi As Date = New Date(y, m, d).AddDays(1)
+        '23 点的子时天干由次日日干起；不分夜子时时日柱也算次日
+        Dim strCi As String = frmBaziToDate.riganzhiBZto(CShort(dtCi.Year), CShort(dtCi.Month), CShort(dtCi.Day))
+        Dim strRi As String = IIf(h = 23 And FujiaYezishi = False, strCi, frmBaziToDate.riganzhiBZto(y, m, d))
         BaZi(5) = Mid(strRi, 1, 1) : BaZi(6) = Mid(strRi, 2, 1)
-        '五鼠遁：子时天干由日干起（夜子时用次日日干）
-        Dim intRigan As Short = IntTiganshu(BaZi(5))
-        If h = 23 Then intRigan = IntTiganshu(Mid(frmBaziToDate.riganzhiBZto(CShort(dtCi.Year), CShort(dtCi.Month), CShort(dtCi.Day)), 1, 1))
+        '五鼠遁：时干由日干起
+        Dim intRigan As Short = IntTiganshu(Mid(IIf(h = 23, strCi, strRi), 1, 1))
         Dim intShi As Short = CShort(((h + 1) \ 2) Mod 12 + 1)
         BaZi(8) = ArrDizhi(intShi)
         BaZi(7) = ArrTiangan((((intRigan - 1) Mod 5) * 2 + intShi - 1) Mod 10 + 1)

@@ -5,6 +5,7 @@ Imports System.IO
 
 Partial Friend Class frmMain
     Inherits System.Windows.Forms.Form
+    Private strQiyun As String = "" '起运、交运两行
 
     '----------------------------排八字：先计算，再把结果写进文本框----------------------------
     Public Sub diaplay()
@@ -28,11 +29,11 @@ Partial Friend Class frmMain
         riganzhi(Gyear, GMonth, GDay, GHour)
         GetSizhu()
         functrueyear()
+        funcNlriye()
         StrBazi = BaZi(1) & BaZi(2) & BaZi(3) & BaZi(4) & BaZi(5) & BaZi(6) & BaZi(7) & BaZi(8)
 
         PaiTaiyuanMinggong()
         PaiDayun()
-        InitSome()
         PaiShishen()
         PaiWangshuai()
 
@@ -99,7 +100,6 @@ Partial Friend Class frmMain
                  & "交运：" & dtJiaoyun.Year & "年" & dtJiaoyun.Month & "月" & dtJiaoyun.Day & "日交运，以后逢" _
                  & Microsoft.VisualBasic.Strings.Right(CStr(dtJiaoyun.Year), 1) & "、" & Microsoft.VisualBasic.Strings.Right(CStr(dtJiaoyun.Year + 5), 1) & "年交大运" & vbCrLf
     End Sub
-    Private strQiyun As String = ""
 
     '十神、藏干、大运十神
     Private Sub PaiShishen()
@@ -132,24 +132,11 @@ Partial Friend Class frmMain
             LiuqinDayunZ(i) = gLiuqinstrDaYunZhCG(i, 1)
         Next i
 
-        '五行个数：本气与连藏干
-        Dim strWuxing() As String = {"金", "木", "水", "火", "土"}
-        For i = 0 To 4
-            SizhuWuhang(i) = 0 : SizhuWuhangYuqi(i) = 0
-            For j = 1 To 8
-                If (j Mod 2 = 1 And StrTianganWuXing(BaZi(j)) = strWuxing(i)) Or (j Mod 2 = 0 And StrDizhiWuXing(BaZi(j)) = strWuxing(i)) Then SizhuWuhang(i) += 1
-                If j Mod 2 = 1 And StrTianganWuXing(BaZi(j)) = strWuxing(i) Then SizhuWuhangYuqi(i) += 1
-            Next j
-            For j = 0 To 3
-                For Each strGan As String In New String() {ZhCG(j, 0), ZhCG(j, 1), ZhCG(j, 2)}
-                    If strGan <> "" AndAlso StrTianganWuXing(strGan) = strWuxing(i) Then SizhuWuhangYuqi(i) += 1
-                Next
-            Next j
-        Next i
     End Sub
 
     '旺衰：Module5 的干支作用、Module19 的五行得分，定出日主旺衰等级、各十神强弱与喜忌
     Private Sub PaiWangshuai()
+        InitSome()
         Dizhi_ChongXingHai()
         TianganHuahe()
         DizhiSanhui()
@@ -179,6 +166,14 @@ Partial Friend Class frmMain
             End Select
         Next
         FindAllvar()
+        '五行个数：本气取 Ganzhiwuxing 的 gintBaZiWuhang（金、木、水、火、土），连藏干再加地支所藏天干
+        For i = 0 To 4
+            SizhuWuhang(i) = gintBaZiWuhang(i)
+            SizhuWuhangYuqi(i) = gintTianganWuhang(i)
+            For Each strGan As String In ZhCG
+                If strGan <> "" AndAlso StrTianganWuXing(strGan) = Choose(i + 1, "金", "木", "水", "火", "土") Then SizhuWuhangYuqi(i) += 1
+            Next
+        Next i
         FuncMingJuFenXi_19()
         '各十神的强弱取其五行类别得分（1 同我、2 生我、3 克我、4 我克、5 我生）的四分之一
         dqbid = gBaziShishenDefen(1) \ 4 : dqjied = dqbid
@@ -239,7 +234,7 @@ Partial Friend Class frmMain
                   & "阳历" & GBJyear & "年" & GBJMonth & "月" & GBJDay & "日" & GBJHour & "时" & GBJMinute & "分" & vbCrLf)
         If Not gbweizhishengfen Then sb.Append("真太阳时：" & Gyear & "年" & GMonth & "月" & GDay & "日" & GHour & "时" & GMinute & "分" & vbCrLf)
         sb.Append("农历：" & NYear & "年" & IIf(Runyue = "是", "闰", "") & NMonth & "月" & NDay & "日" & BaZi(8) & "时　　" _
-                  & "生肖：" & funcShuXiang(BaZi(2)) & "　　" & gsNlriyeText() & vbCrLf)
+                  & "生肖：" & funcShuXiang(BaZi(2)) & "　　" & gsNlriye & vbCrLf)
         sb.Append(gstrJieqi & vbCrLf & vbCrLf)
 
         '八字与大运
@@ -408,11 +403,6 @@ Partial Friend Class frmMain
         If RegData.RegInfoFlag = False Then sb.Append(unRegister)
         If gstrEndInfo <> "" Then sb.Append(vbCrLf & gstrEndInfo & vbCrLf)
         Return sb.ToString()
-    End Function
-
-    Private Function gsNlriyeText() As String
-        funcNlriye()
-        Return gsNlriye
     End Function
 
     '按给定次序把各项排成一行，每项占 intKuan 个全角字宽

@@ -20,7 +20,7 @@ Public Class frmPaint
     Private ReadOnly strZhuming() As String = {"年柱", "月柱", "日柱", "时柱"}
 
     Private Sub frmPaint_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim i, j As Integer
+        Dim i As Integer
         Dim strName As String = Trim(frmMain.txtName.Text)
 
         If strName = "" Then
@@ -44,16 +44,12 @@ Public Class frmPaint
             End If
         Next
 
-        '五行个数：四干四支各算一个。
-        For i = 0 To 4
-            intWuxingShu(i) = 0
-        Next
-        For i = 0 To 3
-            For j = 0 To 4
-                If StrTianganWuXing(strGan(i)) = strWuxing(j) Then intWuxingShu(j) += 1
-                If StrDizhiWuXing(strZhi(i)) = strWuxing(j) Then intWuxingShu(j) += 1
-            Next
-        Next
+        '五行个数：Ganzhiwuxing 数出的 gintBaZiWuhang，次序为 金、木、水、火、土。
+        intWuxingShu(0) = gintBaZiWuhang(1) '木
+        intWuxingShu(1) = gintBaZiWuhang(3) '火
+        intWuxingShu(2) = gintBaZiWuhang(4) '土
+        intWuxingShu(3) = gintBaZiWuhang(0) '金
+        intWuxingShu(4) = gintBaZiWuhang(2) '水
 
         '五行得分：gBaziWuxingDefen 的 1 到 5 依次是 金、木、水、火、土。
         intWuxingDefen(0) = gBaziWuxingDefen(2) '木

@@ -1,18 +1,9 @@
 Imports System.Linq
-Imports Microsoft.Win32
 
 '[report]：报告各段、三种排法、输入生日、命例
 <TestFixture, Apartment(Threading.ApartmentState.STA)>
 Public Class BaogaoTests
-    Private f As frmMain
-
-    <SetUp> Public Sub Qidong()
-        f = QidongChengxu()
-    End Sub
-
-    <TearDown> Public Sub Guanbi()
-        GuanbiChengxu()
-    End Sub
+    Inherits ChengxuCeshi
 
     <Test> Public Sub Baogao_QuanbuDuanluoYuBaziRtf()
         Paipan(f, "王五", 2000, 1, 1, 12, 0, False)

@@ -38,6 +38,21 @@ Friend Module Chengxu
 End Module
 
 ''' <summary>
+''' 各测试类的共同开头：每个测试都像新用户那样启动程序，测完关掉。
+''' </summary>
+Public MustInherit Class ChengxuCeshi
+    Friend f As frmMain
+
+    <SetUp> Public Overridable Sub Qidong()
+        f = QidongChengxu()
+    End Sub
+
+    <TearDown> Public Overridable Sub Guanbi()
+        GuanbiChengxu()
+    End Sub
+End Class
+
+''' <summary>
 ''' 对话框与消息框会阻塞测试线程：用一个计时器在它们打开后替用户操作，并记下消息框的文字。
 ''' </summary>
 Friend Class Duihua

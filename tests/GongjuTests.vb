@@ -3,15 +3,7 @@ Imports System.Linq
 '[tools]：工具菜单的对话框、二十四孝图、八字图解、查找替换、打印
 <TestFixture, Apartment(Threading.ApartmentState.STA)>
 Public Class GongjuTests
-    Private f As frmMain
-
-    <SetUp> Public Sub Qidong()
-        f = QidongChengxu()
-    End Sub
-
-    <TearDown> Public Sub Guanbi()
-        GuanbiChengxu()
-    End Sub
+    Inherits ChengxuCeshi
 
     '像用户那样点菜单打开一个模式对话框，在 caozuo 里操作它，然后关掉它；返回其间弹出的消息框文字。
     'caozuo 放到计时器事件之外去做（BeginInvoke），这样它弹出的消息框也能被计时器关掉。

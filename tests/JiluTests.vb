@@ -4,16 +4,16 @@ Imports Microsoft.Win32
 '[records]：记录树、客户资料、抬头及结尾信息、排八字设置、启动密码、关于、注册
 <TestFixture, Apartment(Threading.ApartmentState.STA)>
 Public Class JiluTests
-    Private f As frmMain
+    Inherits ChengxuCeshi
     Private ReadOnly strMulu As String = Path.GetDirectoryName(GetType(frmMain).Assembly.Location)
 
-    <SetUp> Public Sub Qidong()
+    Public Overrides Sub Qidong()
         Qingli()
-        f = QidongChengxu()
+        MyBase.Qidong()
     End Sub
 
-    <TearDown> Public Sub Guanbi()
-        GuanbiChengxu()
+    Public Overrides Sub Guanbi()
+        MyBase.Guanbi()
         Qingli()
     End Sub
 

@@ -3,15 +3,7 @@ Imports System.Linq
 '[build] [data] [chart]：启动、日历数据、排盘
 <TestFixture, Apartment(Threading.ApartmentState.STA)>
 Public Class PaipanTests
-    Private f As frmMain
-
-    <SetUp> Public Sub Qidong()
-        f = QidongChengxu()
-    End Sub
-
-    <TearDown> Public Sub Guanbi()
-        GuanbiChengxu()
-    End Sub
+    Inherits ChengxuCeshi
 
     <Test> Public Sub Qidong_ZhuchuangkouWeizhuce()
         StringAssert.StartsWith("青木排八字专业程序 V7.3.7", f.Text)
