@@ -187,7 +187,6 @@ Partial Friend Class frmMain
         For i = 0 To 4
             WSH(i) = False
         Next i
-        lstrWangShuai = gBaziZongheDefen
         Dim strDengji() As String = {"很旺", "偏旺", "中和", "偏弱", "很弱"}
         Dim intDengji As Short
         Select Case gBaziZongheDefen
