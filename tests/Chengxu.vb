@@ -16,6 +16,9 @@ Friend Module Chengxu
     Public Sub GuanbiChengxu()
         If Global.PaiBazi.My.MyProject.Forms.frmMain IsNot Nothing Then Global.PaiBazi.My.MyProject.Forms.frmMain.Dispose()
         Global.PaiBazi.My.MyProject.Forms.frmMain = Nothing
+        '字体等 GDI+ 对象在测试线程等待时就回收掉：Mono 的 libgdiplus 在终结器线程与界面线程同时动字体时会崩溃
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
     End Sub
 
     '在输入面板上填好出生资料后按“执行”
