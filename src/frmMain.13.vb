@@ -458,27 +458,41 @@ Partial Class frmMain
                 ' already gone and the node still in the tree.
                 My.Computer.FileSystem.DeleteFile(danleixiaozu(i)) '删除第i号文件名称数组中的第i号文件
             Next
+            '后面的大类在数组里依次前移一位，与树中的节点一致
+            Dim j As Integer
+            For i = TreeView1.SelectedNode.Index To JIEDIANDALEI - 1
+                intXiaoleiShu(i) = intXiaoleiShu(i + 1)
+                arraylei(i, 0) = arraylei(i + 1, 0)
+                For j = 0 To intXiaoleiShu(i) - 1
+                    arrayDanlei(i, j, 0) = arrayDanlei(i + 1, j, 0)
+                    arrayDanlei(i, j, 1) = arrayDanlei(i + 1, j, 1)
+                Next
+            Next
+            JIEDIANDALEI -= 1
             ' The node is removed only after every matching file has been deleted.
             TreeView1.Nodes.Remove(TreeView1.SelectedNode) ' 删除“右击”选中的节点，一定要有这句话，不然依然存在该节点。
         ElseIf TreeView1.SelectedNode.Level <> 0 Then
             '如果删除的是某小类
             Try
-                ' The slot is blanked rather than removed, so the numbering of the other clients
-                ' in the category does not shift. With category Index 0 and client Index 2 this
-                ' writes arrayDanlei(0, 3, 1).
-                arrayDanlei(TreeView1.SelectedNode.Parent.Index, TreeView1.SelectedNode.Index + 1, 1) = "" '删除小类但序号在大类中依然存在
-                ' The slot is already blank when this runs. If the delete fails, the slot stays
-                ' blank and the count below is not lowered.
+                ' The later clients move up one slot, so the slots keep the order of the nodes.
+                ' With category Index 0 and client Index 2 slot 3 takes the name of slot 4, and
+                ' so on; the last slot is blanked.
+                Dim intDalei As Integer = TreeView1.SelectedNode.Parent.Index, intkk As Integer
+                For intkk = TreeView1.SelectedNode.Index + 1 To intXiaoleiShu(intDalei) - 2 '后面的小类依次前移，序号与树中的节点一致
+                    arrayDanlei(intDalei, intkk, 1) = arrayDanlei(intDalei, intkk + 1, 1)
+                Next
+                arrayDanlei(intDalei, intXiaoleiShu(intDalei) - 1, 1) = ""
+                ' The count drops with the node, which leaves the tree below even when the
+                ' file delete fails.
+                intXiaoleiShu(intDalei) -= 1
                 My.Computer.FileSystem.DeleteFile(FilePath)
-                ' The count drops only after the file delete succeeded.
-                intXiaoleiShu(TreeView1.SelectedNode.Parent.Index) -= 1
             Catch ex As Exception
                 ' Errors are shown and swallowed, so the node removal below still runs.
                 MessageBox.Show(ex.Message)
             End Try
             ' This sits outside the Try, so the node leaves the tree even when its file could not
             ' be deleted.
-            TreeView1.Nodes.Remove(TreeView1.SelectedNode) ' 删除“右击”选中的节点，一定要有这句话，不然依然存在该节点。
+            TreeView1.SelectedNode.Remove() ' 删除“右击”选中的节点，一定要有这句话，不然依然存在该节点。
         End If
     End Sub
 

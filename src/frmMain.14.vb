@@ -103,6 +103,8 @@ Partial Friend Class frmMain
                 Next
 
                 TreeView1.SelectedNode.Text = gstrRename '更改所选节点的文字。
+                arraylei(intMaodda, 0) = gstrRename '数组里的大类名也随之更改。
+                arrayDanlei(intMaodda, 0, 0) = gstrRename
                 ' The count is taken once, but GetFiles is read again on every pass below. Renames
                 ' wait for the second loop so the listing stays unchanged during the scan.
                 Dim intWenjianshu As Integer = My.Computer.FileSystem.GetFiles(KEHUJILUWENJIANJIA).Count '统计文件夹下面的文件个数。

@@ -61,6 +61,8 @@ Partial Friend Class frmMain
         Else
             My.Computer.FileSystem.CreateDirectory(KEHUJILUWENJIANJIA)
             File.WriteAllText(JIEDIANFILE, XiaoleiQiecuoxiafen)
+            getXiaoleimingcheng() '第一次运行：读入刚写好的默认目录
+            Creatjiedian()
         End If
 
         TreeView1.PathSeparator = "."

@@ -92,20 +92,31 @@ Public Class JiluTests
         StringAssert.Contains("庚午", f.RtbPrintCtrl1.Text)
     End Sub
 
-    <Test> Public Sub Jilu_ShanchuJiluHeMulu()
+    '第一次运行就查重名；删掉记录或目录后，数组仍与树一致：重名照样拒绝，删掉的目录名可以再用
+    <Test> Public Sub Jilu_ShanchuJiluHeMuluHouChongmingRengJujue()
+        Dim strChongming As String = "此目录里有相同的客户名了，请修改求占人姓名，然后再保存。"
         Paipan(f, "张三", 1990, 5, 20, 10, 30, True)
-        f.TreeView1.SelectedNode = f.TreeView1.Nodes(1)
+        f.TreeView1.SelectedNode = f.TreeView1.Nodes(4)
         f.ToolStripMenuItem16.PerformClick()
+        f.txtName.Text = "李四" : f.ToolStripMenuItem16.PerformClick()
+        f.txtName.Text = "张三"
+        Assert.AreEqual({strChongming}, Dakai(AddressOf f.ToolStripMenuItem16.PerformClick).ToArray())
+        f.TreeView1.SelectedNode = Jiedian("客户.张三")
+        Dakai(AddressOf f.ToolStripMenuItem17.PerformClick)
+        Assert.IsFalse(File.Exists(Path.Combine(strMulu, "Kehujilu", "客户.张三.rtf")))
+        f.TreeView1.SelectedNode = f.TreeView1.Nodes(1)
+        Dakai(AddressOf f.ToolStripMenuItem17.PerformClick)
+        Assert.IsEmpty(Dakai(AddressOf f.AddGenjiedianAToolStripMenuItem.PerformClick, Sub(frm)
+                                                                                          frm.Controls("txtName").Text = "同学"
+                                                                                          CType(frm.Controls("cmdOK"), Button).PerformClick()
+                                                                                      End Sub))
+        f.TreeView1.SelectedNode = f.TreeView1.Nodes(3)
+        f.txtName.Text = "王五" : f.ToolStripMenuItem16.PerformClick()
         f.txtName.Text = "李四"
-        f.ToolStripMenuItem16.PerformClick()
-        f.TreeView1.SelectedNode = Jiedian("同学.张三")
-        Dakai(AddressOf f.ToolStripMenuItem17.PerformClick)
-        Assert.IsFalse(File.Exists(Path.Combine(strMulu, "Kehujilu", "同学.张三.rtf")))
-        f.TreeView1.SelectedNode = f.TreeView1.Nodes(1)
-        Dakai(AddressOf f.ToolStripMenuItem17.PerformClick)
-        Assert.IsFalse(File.Exists(Path.Combine(strMulu, "Kehujilu", "同学.李四.rtf")))
+        Assert.AreEqual({strChongming}, Dakai(AddressOf f.ToolStripMenuItem16.PerformClick).ToArray())
         Chongqi()
-        Assert.AreEqual({"亲人", "同事", "朋友", "客户", "其它"}, f.TreeView1.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
+        Assert.AreEqual({"亲人", "同事", "朋友", "客户", "其它", "同学"}, f.TreeView1.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
+        Assert.AreEqual({"李四", "王五"}, f.TreeView1.Nodes(3).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
     End Sub
 
     <Test> Public Sub Kehu_PaipanYuCuowuJujue()
