@@ -110,14 +110,15 @@ Friend Class frmFujiaxinxi
         chkFujiaZhongshenGua.CheckState = CType(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\CyroNex .net\PaiBazi737", "FujiaZhongshenGua", "1"), Short)
         chkLiuNianBianhua.CheckState = CType(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\CyroNex .net\PaiBazi737", "FujiaLiuNianBianhua", "1"), Short)
 
-        ' These defaults differ from the rest: fan/fuyin, adding to the client records, the ye/zi
-        ' hour split and the zhongqi life-palace option start unchecked on first use.
+        ' These defaults differ from the rest: fan/fuyin, adding to the client records and the
+        ' ye/zi hour split start unchecked on first use. The zhongqi life-palace option starts
+        ' checked, the same default that GetFujiaxinxi reads.
         chkFujiafanfuyin.CheckState = CType(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\CyroNex .net\PaiBazi737", "Fujiafanfuyin", "0"), Short)
         chkJiarukhzl.CheckState = CType(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\CyroNex .net\PaiBazi737", "FujiaJiarukhzl", "0"), Short)
         chkYezishi.CheckState = CType(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\CyroNex .net\PaiBazi737", "FujiaYezishi", "0"), Short)
         chkRiganLunm.CheckState = CType(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\CyroNex .net\PaiBazi737", "FujiaRiganLunm", "1"), Short)
         chkShuzimy.CheckState = CType(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\CyroNex .net\PaiBazi737", "FujiaShuzimy", "1"), Short)
-        chkZhqiminggong.CheckState = CType(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\CyroNex .net\PaiBazi737", "FujiaZhqiminggong", "0"), Short)
+        chkZhqiminggong.CheckState = CType(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\CyroNex .net\PaiBazi737", "FujiaZhqiminggong", "1"), Short)
 
         ' 八字大运排列设置
         rdbBaZiDayunShuZY.Checked = CType(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\CyroNex .net\PaiBazi737", "rdbBaZiDayunShuZY", "true"), Boolean)

@@ -43,6 +43,7 @@ Partial Friend Class frmMain
         Dayunshsh()
         QiuChangyongshsh()
 
+        RtbPrintCtrl1.Font = New Font("宋体", fontSize, FontStyle.Regular) '整篇报告用设置的字号，ChangeColor 再改各段
         RtbPrintCtrl1.Text = XieBaogao()
         paibaziOk = True
     End Sub

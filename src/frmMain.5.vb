@@ -11,6 +11,7 @@ Partial Friend Class frmMain
 	Private Sub cmdPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdPrint.Click
         Try
             If PrintDialog1.ShowDialog() = DialogResult.OK Then
+                PrintDocument1.PrintController = New System.Drawing.Printing.StandardPrintController '打印预览后 Mono 留下的是预览的控制器
                 PrintDocument1.Print()
             End If
         Catch ex As Exception

@@ -172,7 +172,7 @@ Partial Friend Class frmMain
 			Dim s As String = ""
 			' Rebuilds the folder part with a trailing backslash. Example: "C:\docs\a.rtf" splits
 			' into {"C:", "docs", "a.rtf"} and gives "C:\docs\".
-			Dim temp As String() = Split(FileTitle, "\")
+			Dim temp As String() = Split(Replace(FileTitle, "/", "\"), "\") 'Mono 下路径用“/”分隔，先统一成“\”
 			If temp.Length > 1 Then
 				While j < temp.Length - 1
 					s = s & temp(j) & "\"
@@ -220,7 +220,7 @@ Partial Friend Class frmMain
 			Dim s As String = ""
 			' Same folder extraction as in Open; the two copies must stay in step so both store
 			' the same form of path.
-			Dim temp As String() = Split(FileTitle, "\")
+			Dim temp As String() = Split(Replace(FileTitle, "/", "\"), "\") 'Mono 下路径用“/”分隔，先统一成“\”
 			If temp.Length > 1 Then
 				While j < temp.Length - 1
 					s = s & temp(j) & "\"

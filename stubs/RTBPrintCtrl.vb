@@ -12,22 +12,45 @@ Namespace Global.RTBPrintCtrl.RTBPrintCtrl
     Public Class RTBPrintCtrl
         Inherits RichTextBox
 
-        '打印从 charFrom 到 charTo 的文字，返回下一页开始的字符位置（总是向前推进）
+        '打印从 charFrom 到 charTo 的文字，返回下一页开始的字符位置（总是向前推进）。
+        'libgdiplus 不会在汉字之间折行，所以这里自己逐行折：每一行都不超出 e.MarginBounds。
         Public Function Print(ByVal charFrom As Integer, ByVal charTo As Integer, ByVal e As PrintPageEventArgs) As Integer
             Dim strText As String = Me.Text
             If charTo > strText.Length Then charTo = strText.Length
             If charFrom >= charTo Then Return charTo
-            Dim strPage As String = strText.Substring(charFrom, charTo - charFrom)
-            Dim rectPage As RectangleF = e.MarginBounds
-            Dim intFitted, intLines As Integer
+            Dim rectPage As Rectangle = e.MarginBounds
+            'Mono 的 libgdiplus 在打印机的页面（PostScript）上画文字时不理会 PageUnit，一个单位就是一点（1/72 英寸），
+            '线条和预览的位图却是 1/100 英寸：画在打印机上时把文字缩回 1/100 英寸，才与 e.MarginBounds 一致。
+            '（Mono 的各页共用一个 Graphics，所以画完恢复原状）
+            Dim objZhuangtai As Drawing2D.GraphicsState = e.Graphics.Save()
+            If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso e.Graphics.DpiX = e.PageSettings.PrinterResolution.X Then e.Graphics.ScaleTransform(0.72F, 0.72F)
+            Dim sngHanggao As Single = Me.Font.GetHeight(e.Graphics)
+            Dim sngY As Single = rectPage.Top
+            Dim intWeizhi As Integer = charFrom
             Using fmt As New StringFormat(StringFormat.GenericTypographic)
-                fmt.FormatFlags = fmt.FormatFlags Or StringFormatFlags.LineLimit
-                fmt.Trimming = StringTrimming.Word
-                e.Graphics.MeasureString(strPage, Me.Font, rectPage.Size, fmt, intFitted, intLines)
-                If intFitted < 1 Then intFitted = 1
-                e.Graphics.DrawString(strPage.Substring(0, intFitted), Me.Font, Brushes.Black, rectPage, fmt)
+                fmt.FormatFlags = fmt.FormatFlags Or StringFormatFlags.MeasureTrailingSpaces Or StringFormatFlags.NoWrap
+                '每页至少打印一行，免得页面太小时停在原地
+                Do While intWeizhi < charTo AndAlso (sngY + sngHanggao <= rectPage.Bottom OrElse intWeizhi = charFrom)
+                    Dim intHuanhang As Integer = strText.IndexOf(vbLf, intWeizhi, charTo - intWeizhi)
+                    If intHuanhang < 0 Then intHuanhang = charTo
+                    '二分查找放得下的最多字符数（至少一个）
+                    Dim intZuiduo As Integer = intHuanhang - intWeizhi, intZuishao As Integer = Math.Min(1, intZuiduo)
+                    Do While intZuishao < intZuiduo
+                        Dim intZhong As Integer = (intZuishao + intZuiduo + 1) \ 2
+                        If e.Graphics.MeasureString(strText.Substring(intWeizhi, intZhong).TrimEnd(ChrW(13)), Me.Font, PointF.Empty, fmt).Width <= rectPage.Width Then
+                            intZuishao = intZhong
+                        Else
+                            intZuiduo = intZhong - 1
+                        End If
+                    Loop
+                    e.Graphics.DrawString(strText.Substring(intWeizhi, intZuishao).TrimEnd(ChrW(13)), Me.Font, Brushes.Black, rectPage.Left, sngY, fmt)
+                    intWeizhi += intZuishao
+                    If intWeizhi = intHuanhang AndAlso intWeizhi < charTo Then intWeizhi += 1 '跳过换行符
+                    sngY += sngHanggao
+                Loop
             End Using
-            Return charFrom + intFitted
+            e.Graphics.Restore(objZhuangtai)
+            Return intWeizhi
         End Function
 
         '复制、剪切：Mono 放进剪贴板的 RTF 把汉字写坏了（粘贴出来是乱码），换成改好的 SelectedRtf 和纯文本。

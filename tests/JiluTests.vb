@@ -188,6 +188,22 @@ Public Class JiluTests
         Assert.IsFalse(f.RtbPrintCtrl1.Text.Contains("排小运"))
     End Sub
 
+    '只选“五号”就确定：整篇报告（不只 ChangeColor 改过的各段）都是 10.5 磅；命宫仍照程序的默认由中气起
+    <Test> Public Sub Shezhi_WuhaoZitiYuZhongqiMinggong()
+        Dakai(AddressOf f.mnu_Set.PerformClick, Sub(frm)
+                                                    Dim sz As frmFujiaxinxi = frm
+                                                    sz.CombFontSize.Text = "五号"
+                                                    sz.cmdOk.PerformClick()
+                                                End Sub)
+        Paipan(f, "张三", 2000, 1, 1, 12, 0, True)
+        StringAssert.Contains("命宫：壬申", f.RtbPrintCtrl1.Text)
+        For Each strZi As String In {"胎元：", "性格简评：", "您还没有注册本软件"}
+            f.RtbPrintCtrl1.SelectionStart = f.RtbPrintCtrl1.Text.IndexOf(strZi) + strZi.Length + 2
+            f.RtbPrintCtrl1.SelectionLength = 1
+            Assert.AreEqual(10.5F, f.RtbPrintCtrl1.SelectionFont.Size, strZi)
+        Next
+    End Sub
+
     <Test> Public Sub Mima_XiaciQidongYaoShuru()
         Dakai(AddressOf f.mnu_SetPass.PerformClick, Sub(frm)
                                                         Dim sm As frmSetPass = frm
