@@ -55,15 +55,12 @@ Partial Friend Class frmMain
                 & "1" & Chr(13) + Chr(10)
 
 
-        If File.Exists(JIEDIANFILE) Then
-            getXiaoleimingcheng()
-            Creatjiedian()
-        Else
+        If Not File.Exists(JIEDIANFILE) Then '第一次运行：先写好默认目录，下面一样读入
             My.Computer.FileSystem.CreateDirectory(KEHUJILUWENJIANJIA)
             File.WriteAllText(JIEDIANFILE, XiaoleiQiecuoxiafen)
-            getXiaoleimingcheng() '第一次运行：读入刚写好的默认目录
-            Creatjiedian()
         End If
+        getXiaoleimingcheng()
+        Creatjiedian()
 
         TreeView1.PathSeparator = "."
         CurYear = Year(strToday)
