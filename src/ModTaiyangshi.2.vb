@@ -42,6 +42,7 @@ Module ModTaiyangshi
                     oledbreader.Close()
                 Catch ex As Exception
                     MsgBox(ex.Message)
+                    Return
                 End Try
             End Using
             Try
@@ -79,6 +80,7 @@ Module ModTaiyangshi
                     oledbreader.Close()
                 Catch ex As Exception
                     MsgBox(ex.Message)
+                    Return
                 End Try
             End Using
             '修正时间。要先算时差，再粗岁。因为时差后，不仅是时分秒，还有日月呢。
