@@ -273,8 +273,8 @@ Module Module11
         If StrDizhiWuXing(BaZi(2)) = "水" Then gstrLouCeng = gstrLouCeng & "1、6、11"
         If StrDizhiWuXing(BaZi(2)) = "火" Then gstrLouCeng = gstrLouCeng & "2、7、12"
         If StrDizhiWuXing(BaZi(2)) = "木" Then gstrLouCeng = gstrLouCeng & "3、8、13"
-        If StrDizhiWuXing(BaZi(2)) = "金" Then gstrLouCeng = gstrLouCeng & "4、8、14"
-        If StrDizhiWuXing(BaZi(2)) = "土" Then gstrLouCeng = gstrLouCeng & "5、9、15"
+        If StrDizhiWuXing(BaZi(2)) = "金" Then gstrLouCeng = gstrLouCeng & "4、9、14"
+        If StrDizhiWuXing(BaZi(2)) = "土" Then gstrLouCeng = gstrLouCeng & "5、10、15"
     End Sub
 
     Public Sub Long_GetPeiHun()
