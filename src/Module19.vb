@@ -603,10 +603,10 @@ Module Module19
             End If
             gBaziWuxingDefen(4) = gBaziWuxingDefen(4) + WANG3 * (gintBaziZhi(6) + gintBaziZhi(7)) + WANG5 * (gintBaziZhi(3) + gintBaziZhi(8) + gintBaziZhi(11))
             '水得分
-            If (gintBaziZhi(6) + gintBaziZhi(7)) <> 0 Then
+            If (gintBaziZhi(6) + gintBaziZhi(7)) <> 0 And (gintBaziZhi(8) + gintBaziZhi(11)) = 0 Then
                 gBaziWuxingDefen(5) = gBaziWuxingDefen(5) + WANG4 * (gintBaziGan(5) + gintBaziGan(6))
             End If
-            If (gintBaziZhi(6) + gintBaziZhi(7)) = 0 And (gintBaziZhi(8) + gintBaziZhi(11)) <> 0 Then
+            If (gintBaziZhi(8) + gintBaziZhi(11)) <> 0 Then
                 gBaziWuxingDefen(5) = gBaziWuxingDefen(5) + WANG3 * (gintBaziGan(5) + gintBaziGan(6))
             End If
             If (gintBaziZhi(5) + gintBaziZhi(2)) <> 0 And (gintBaziZhi(6) + gintBaziZhi(7) + gintBaziZhi(8) + gintBaziZhi(11)) = 0 Then
