@@ -130,7 +130,7 @@ Partial Module Module2
     Function gonglu(ByRef rigan As String, ByRef rizhi As String, ByRef shigan As String, ByRef shizhi As String) As Short
         If rigan = "癸" And rizhi = "亥" And shigan = "癸" And shizhi = "丑" Then
             gonglu = 1
-        ElseIf rigan = "癸" And rizhi = "亥" And shigan = "癸" And shizhi = "亥" Then
+        ElseIf rigan = "癸" And rizhi = "丑" And shigan = "癸" And shizhi = "亥" Then
             gonglu = 1
         ElseIf rigan = "丁" And rizhi = "巳" And shigan = "丁" And shizhi = "未" Then
             gonglu = 1
