@@ -263,9 +263,9 @@ Partial Module Module2
             If jiangxing(wzsz(6), Mid(dayun(i), 2, 1)) Or jiangxing(wzsz(2), Mid(dayun(i), 2, 1)) Then DaYunshensha = DaYunshensha & "将星  "
             If jinyv(wzsz(5), Mid(dayun(i), 2, 1)) Then DaYunshensha = DaYunshensha & "金舆  "
             If lu(wzsz(5), Mid(dayun(i), 2, 1)) Then DaYunshensha = DaYunshensha & "禄    "
-            ' Red-phoenix and heavenly-joy are listed from the fifth period onward.
-            If hongluan(wzsz(2), Mid(dayun(i), 2, 1)) And i >= 4 Then DaYunshensha = DaYunshensha & "红鸾  "
-            If tianxi(wzsz(2), Mid(dayun(i), 2, 1)) And i >= 4 Then DaYunshensha = DaYunshensha & "天喜  "
+            ' Red-phoenix and heavenly-joy are listed for every period.
+            If hongluan(wzsz(2), Mid(dayun(i), 2, 1)) Then DaYunshensha = DaYunshensha & "红鸾  "
+            If tianxi(wzsz(2), Mid(dayun(i), 2, 1)) Then DaYunshensha = DaYunshensha & "天喜  "
             If tianluo(wzsz(6), Mid(dayun(i), 2, 1)) Or tianluo(wzsz(2), Mid(dayun(i), 2, 1)) Then DaYunshensha = DaYunshensha & "天罗  "
             If diwang(wzsz(6), Mid(dayun(i), 2, 1)) Or diwang(wzsz(2), Mid(dayun(i), 2, 1)) Then DaYunshensha = DaYunshensha & "地网  "
             If yangren(wzsz(5), Mid(dayun(i), 2, 1)) Then DaYunshensha = DaYunshensha & "羊刃  "
