@@ -15,7 +15,7 @@ Partial Module Module2
             ' floors the division.
             If ((j - ((begin_year) - (gintTrueYear))) Mod 10 = 0) And ((begin_year - gintTrueYear) < 10) Then
                 LNShensha = LNShensha & CStr(gintTrueYear + j) & "(" & LiuNianGZh((gintTrueYear + j)) & " 交 " & dayun(Int(j / 10)) & " 大运): "
-            ElseIf (((j - ((begin_year) - (gintTrueYear))) Mod 10 = 0) And ((begin_year - gintTrueYear) >= 10)) And (j > 0) Then
+            ElseIf (((j - ((begin_year) - (gintTrueYear))) Mod 10 = 0) And ((begin_year - gintTrueYear) >= 10)) And (j >= (begin_year - gintTrueYear)) Then
                 LNShensha = LNShensha & CStr(gintTrueYear + j) & "(" & LiuNianGZh((gintTrueYear + j)) & " 交 " & dayun(Int((j - 10) / 10)) & " 大运): "
             Else
                 LNShensha = LNShensha & CStr(gintTrueYear + j) & "(" & LiuNianGZh((gintTrueYear + j)) & "): "

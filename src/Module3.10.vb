@@ -13,10 +13,10 @@ Partial Module Module3
             ' period dayun(Int(i/10)); e.g. offset 3 gives i 3→dayun(0), 13→dayun(1).
             If ((i - (begin_year - Gyear)) Mod 10 = 0 And (begin_year - Gyear) < 10) Then
                 StrChonghe = StrChonghe & (Gyear + i) & "(" & LiuNianGZh(Gyear + i) & " 交 " & dayun(CInt(Int(i / 10))) & " 大运): "
-            ElseIf ((i - (begin_year - Gyear)) Mod 10 = 0 And (begin_year - Gyear) >= 10 And i > 0) Then
+            ElseIf ((i - (begin_year - Gyear)) Mod 10 = 0 And (begin_year - Gyear) >= 10 And i >= (begin_year - Gyear)) Then
                 ' Offset 10 or more: the first handover falls at i = offset, and the index drops
-                ' by one decade, e.g. offset 12 gives i 12→dayun(0). i > 0 blocks a false match at
-                ' i = 0 when offset is a multiple of 10.
+                ' by one decade, e.g. offset 12 gives i 12→dayun(0). i >= offset blocks false
+                ' matches before the first handover.
                 StrChonghe = StrChonghe & (Gyear + i) & "(" & LiuNianGZh(Gyear + i) & " 交 " & dayun(CInt(Int((i - 10) / 10))) & " 大运): "
             Else
                 StrChonghe = StrChonghe & (Gyear + i) & "(" & LiuNianGZh(Gyear + i) & "): "
@@ -32,15 +32,15 @@ Partial Module Module3
                    And Bdizhichong(BaZi(6), Mid(LiuNianGZh(Gyear + i), 2, 1)) Then StrChonghe = StrChonghe & "此年与日柱天克地冲 "
             If (Btianganke(BaZi(7), Mid(LiuNianGZh(Gyear + i), 1, 1)) Or Btianganke(Mid(LiuNianGZh(Gyear + i), 1, 1), BaZi(7))) And Tiangan_yinyang(BaZi(7)) = Tiangan_yinyang(Mid(LiuNianGZh(Gyear + i), 1, 1)) _
                    And Bdizhichong(BaZi(8), Mid(LiuNianGZh(Gyear + i), 2, 1)) Then StrChonghe = StrChonghe & "此年与时柱天克地冲 "
-            ' Only years whose i Mod 10 is at least the offset are compared with dayun(Int(i/10));
-            ' offset 3 checks i 13–19 against dayun(1) and skips 10–12.
-            If ((begin_year - Gyear < 10) And (i >= (Int(i / 10) * 10 + begin_year - Gyear)) And (i <= Int(i / 10) * 10 + begin_year - Gyear + 10)) And (Btianganke(Mid(dayun(CInt(Int(i / 10))), 1, 1), Mid(LiuNianGZh(Gyear + i), 1, 1)) Or Btianganke(Mid(LiuNianGZh(Gyear + i), 1, 1), Mid(dayun(CInt(Int(i / 10))), 1, 1))) _
-                    And Tiangan_yinyang(Mid(dayun(CInt(Int(i / 10))), 1, 1)) = Tiangan_yinyang(Mid(LiuNianGZh(Gyear + i), 1, 1)) And Bdizhichong(Mid(dayun(CInt(Int(i / 10))), 2, 1), Mid(LiuNianGZh(Gyear + i), 2, 1)) _
-            Then StrChonghe = StrChonghe & "此年与第" & (Int(i / 10) + 1) & "步大运天克地冲"
-            ' For i 10–19 this always uses dayun(0), whatever the offset.
-            If (begin_year - Gyear >= 10 And i >= 10) And (Btianganke(Mid(dayun(CInt(Math.Abs(Int((i - 10) / 10)))), 1, 1), Mid(LiuNianGZh(Gyear + i), 1, 1)) Or Btianganke(Mid(LiuNianGZh(Gyear + i), 1, 1), Mid(dayun(CInt(Math.Abs(Int((i - 10) / 10)))), 1, 1))) _
-                And Tiangan_yinyang(Mid(dayun(CInt(Math.Abs(Int((i - 10) / 10)))), 1, 1)) = Tiangan_yinyang(Mid(LiuNianGZh(Gyear + i), 1, 1)) And Bdizhichong(Mid(dayun(CInt(Math.Abs(Int((i - 10) / 10)))), 2, 1), Mid(LiuNianGZh(Gyear + i), 2, 1)) _
-            Then StrChonghe = StrChonghe & "此年与第" & (Int((i - 10) / 10) + 1) & "步大运天克地冲"
+            ' Years from the offset on are compared with the running period dayun(Int((i-offset)/10));
+            ' offset 3 checks i 10–12 against dayun(0) and 13–19 against dayun(1).
+            If ((begin_year - Gyear < 10) And (i >= begin_year - Gyear)) And (Btianganke(Mid(dayun(CInt(Math.Abs(Int((i - (begin_year - Gyear)) / 10)))), 1, 1), Mid(LiuNianGZh(Gyear + i), 1, 1)) Or Btianganke(Mid(LiuNianGZh(Gyear + i), 1, 1), Mid(dayun(CInt(Math.Abs(Int((i - (begin_year - Gyear)) / 10)))), 1, 1))) _
+                    And Tiangan_yinyang(Mid(dayun(CInt(Math.Abs(Int((i - (begin_year - Gyear)) / 10)))), 1, 1)) = Tiangan_yinyang(Mid(LiuNianGZh(Gyear + i), 1, 1)) And Bdizhichong(Mid(dayun(CInt(Math.Abs(Int((i - (begin_year - Gyear)) / 10)))), 2, 1), Mid(LiuNianGZh(Gyear + i), 2, 1)) _
+            Then StrChonghe = StrChonghe & "此年与第" & (Int((i - (begin_year - Gyear)) / 10) + 1) & "步大运天克地冲"
+            ' Years from the offset on use the period opened at the last handover.
+            If (begin_year - Gyear >= 10 And i >= begin_year - Gyear) And (Btianganke(Mid(dayun(CInt(Math.Abs(Int((i - (begin_year - Gyear)) / 10)))), 1, 1), Mid(LiuNianGZh(Gyear + i), 1, 1)) Or Btianganke(Mid(LiuNianGZh(Gyear + i), 1, 1), Mid(dayun(CInt(Math.Abs(Int((i - (begin_year - Gyear)) / 10)))), 1, 1))) _
+                And Tiangan_yinyang(Mid(dayun(CInt(Math.Abs(Int((i - (begin_year - Gyear)) / 10)))), 1, 1)) = Tiangan_yinyang(Mid(LiuNianGZh(Gyear + i), 1, 1)) And Bdizhichong(Mid(dayun(CInt(Math.Abs(Int((i - (begin_year - Gyear)) / 10)))), 2, 1), Mid(LiuNianGZh(Gyear + i), 2, 1)) _
+            Then StrChonghe = StrChonghe & "此年与第" & (Int((i - (begin_year - Gyear)) / 10) + 1) & "步大运天克地冲"
 
             ' Combinations, unlike clashes, do not require equal yin-yang.
             If (Btianganhe(BaZi(1), Mid(LiuNianGZh(Gyear + i), 1, 1)) Or Btianganhe(Mid(LiuNianGZh(Gyear + i), 1, 1), BaZi(1))) _
@@ -52,12 +52,12 @@ Partial Module Module3
             If (Btianganhe(BaZi(7), Mid(LiuNianGZh(Gyear + i), 1, 1)) Or Btianganhe(Mid(LiuNianGZh(Gyear + i), 1, 1), BaZi(7))) _
                   And Bdizhihe(BaZi(8), Mid(LiuNianGZh(Gyear + i), 2, 1)) Then StrChonghe = StrChonghe & "此年与时柱天合地合 "
 
-            If ((begin_year - Gyear < 10) And (i >= (Int(i / 10) * 10 + begin_year - Gyear)) And (i <= Int(i / 10) * 10 + begin_year - Gyear + 10)) And (Btianganhe(Mid(dayun(CInt(Int(i / 10))), 1, 1), Mid(LiuNianGZh(Gyear + i), 1, 1)) Or Btianganhe(Mid(LiuNianGZh(Gyear + i), 1, 1), Mid(dayun(CInt(Int(i / 10))), 1, 1))) _
-                    And Bdizhihe(Mid(dayun(CInt(Int(i / 10))), 2, 1), Mid(LiuNianGZh(Gyear + i), 2, 1)) _
-            Then StrChonghe = StrChonghe & "此年与第" & (Int(i / 10) + 1) & "步大运天合地合"
-            If (begin_year - Gyear >= 10 And i >= 10) And (Btianganhe(Mid(dayun(CInt(Math.Abs(Int((i - 10) / 10)))), 1, 1), Mid(LiuNianGZh(Gyear + i), 1, 1)) Or Btianganhe(Mid(LiuNianGZh(Gyear + i), 1, 1), Mid(dayun(CInt(Math.Abs(Int((i - 10) / 10)))), 1, 1))) _
-                And Bdizhihe(Mid(dayun(CInt(Math.Abs(Int((i - 10) / 10)))), 2, 1), Mid(LiuNianGZh(Gyear + i), 2, 1)) _
-            Then StrChonghe = StrChonghe & "此年与第" & (Int((i - 10) / 10) + 1) & "步大运天合地合"
+            If ((begin_year - Gyear < 10) And (i >= begin_year - Gyear)) And (Btianganhe(Mid(dayun(CInt(Math.Abs(Int((i - (begin_year - Gyear)) / 10)))), 1, 1), Mid(LiuNianGZh(Gyear + i), 1, 1)) Or Btianganhe(Mid(LiuNianGZh(Gyear + i), 1, 1), Mid(dayun(CInt(Math.Abs(Int((i - (begin_year - Gyear)) / 10)))), 1, 1))) _
+                    And Bdizhihe(Mid(dayun(CInt(Math.Abs(Int((i - (begin_year - Gyear)) / 10)))), 2, 1), Mid(LiuNianGZh(Gyear + i), 2, 1)) _
+            Then StrChonghe = StrChonghe & "此年与第" & (Int((i - (begin_year - Gyear)) / 10) + 1) & "步大运天合地合"
+            If (begin_year - Gyear >= 10 And i >= begin_year - Gyear) And (Btianganhe(Mid(dayun(CInt(Math.Abs(Int((i - (begin_year - Gyear)) / 10)))), 1, 1), Mid(LiuNianGZh(Gyear + i), 1, 1)) Or Btianganhe(Mid(LiuNianGZh(Gyear + i), 1, 1), Mid(dayun(CInt(Math.Abs(Int((i - (begin_year - Gyear)) / 10)))), 1, 1))) _
+                And Bdizhihe(Mid(dayun(CInt(Math.Abs(Int((i - (begin_year - Gyear)) / 10)))), 2, 1), Mid(LiuNianGZh(Gyear + i), 2, 1)) _
+            Then StrChonghe = StrChonghe & "此年与第" & (Int((i - (begin_year - Gyear)) / 10) + 1) & "步大运天合地合"
 
             StrChonghe = StrChonghe & vbCrLf
         Next i

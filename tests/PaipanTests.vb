@@ -58,6 +58,9 @@ Public Class PaipanTests
         Paipan(f, "王五", 2000, 1, 1, 12, 0, True)
         Assert.AreEqual("己卯 丙子 戊午 戊午", Sizhu())
         Assert.AreEqual({"乙亥", "甲戌"}, dayun.Take(2).ToArray())
+        '起运超过十年、第十一年才交运：流年从交运那年起对第一步大运
+        Paipan(f, "王五", 2000, 8, 7, 11, 0, False)
+        StringAssert.Contains("2011(辛卯 交 壬午 大运)", f.RtbPrintCtrl1.Text)
     End Sub
 
     <Test> Public Sub Paipan_ZishiSuanCiri()
