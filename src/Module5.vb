@@ -232,7 +232,7 @@ Module Module5
             gniangan = gniangan - 1
             gyuegan = gyuegan + 1
         End If
-        If Igh(0) = False And Igh(1) = False And gyrgshk(2) = True And Btianganke(BaZi(3), BaZi(1)) = True Then
+        If Igh(0) = False And Igh(1) = False And Btianganke(BaZi(3), BaZi(1)) = True Then
             gnygshk(2) = True
             gniangan = gniangan - 1
             gyuegan = gyuegan - 1
@@ -254,12 +254,12 @@ Module Module5
             gyuegan = gyuegan - 1
             WSpoint = WSpoint + 1
         End If
-        If Igh(0) = False And Igh(1) = False And Igh(2) = False And grsgshk(2) = False And Btianganke(BaZi(5), BaZi(3)) = True Then
+        If Igh(0) = False And Igh(1) = False And Igh(2) = False And Btianganke(BaZi(7), BaZi(5)) = False And Btianganke(BaZi(5), BaZi(3)) = True Then
             gyrgshk(2) = True
             gyuegan = gyuegan - 1
             WSpoint = WSpoint - 1
         End If
-        If Igh(0) = False And Igh(1) = False And Igh(2) = False And grsgshk(2) = False And Btiangansheng(BaZi(5), BaZi(3)) = True Then
+        If Igh(0) = False And Igh(1) = False And Igh(2) = False And Btianganke(BaZi(7), BaZi(5)) = False And Btiangansheng(BaZi(5), BaZi(3)) = True Then
             gyrgshk(3) = True
             gyuegan = gyuegan + 1
             WSpoint = WSpoint - 1
@@ -297,22 +297,22 @@ Module Module5
     Public Sub GanZhiShengKe()
         ' VB And does not short-circuit, so StrWuXingGuanxi is called even when an earlier gate is
         ' False.
-        If Igh(1) = False And gnygshk(2) = False And StrWuXingGuanxi(StrTianganWuXing(BaZi(1)), StrDizhiWuXing(BaZi(2))) = "相克" Then
+        If Igh(0) = False And gnygshk(2) = False And StrWuXingGuanxi(StrTianganWuXing(BaZi(1)), StrDizhiWuXing(BaZi(2))) = "相克" Then
             gniangan = gniangan - 1
             gnianzhi = gnianzhi - 1
         End If
-        If Igh(1) = False And gnygshk(2) = False And StrWuXingGuanxi(StrTianganWuXing(BaZi(1)), StrDizhiWuXing(BaZi(2))) = "相生" Then
+        If Igh(0) = False And gnygshk(2) = False And StrWuXingGuanxi(StrTianganWuXing(BaZi(1)), StrDizhiWuXing(BaZi(2))) = "相生" Then
             gniangan = gniangan - 1
             gnianzhi = gnianzhi + 1
         End If
         ' Here the branch is the first argument, so this is the branch acting on the stem. It is
         ' blocked when the year branch is clashed by the month or day branch, or when it is in the
         ' year/month six-combination.
-        If Igh(1) = False And chong24 = False And chong26 = False And Izh(0) = False And StrWuXingGuanxi(StrDizhiWuXing(BaZi(2)), StrTianganWuXing(BaZi(1))) = "相克" Then
+        If Igh(0) = False And chong24 = False And chong26 = False And Izh(0) = False And StrWuXingGuanxi(StrDizhiWuXing(BaZi(2)), StrTianganWuXing(BaZi(1))) = "相克" Then
             gniangan = gniangan - 1
             gnianzhi = gnianzhi - 1
         End If
-        If Igh(1) = False And chong24 = False And chong26 = False And Izh(0) = False And StrWuXingGuanxi(StrDizhiWuXing(BaZi(2)), StrTianganWuXing(BaZi(1))) = "相生" Then
+        If Igh(0) = False And chong24 = False And chong26 = False And Izh(0) = False And StrWuXingGuanxi(StrDizhiWuXing(BaZi(2)), StrTianganWuXing(BaZi(1))) = "相生" Then
             gniangan = gniangan + 1
             gnianzhi = gnianzhi - 1
         End If
@@ -363,12 +363,12 @@ Module Module5
             gshigan = gshigan - 1
             gshizhi = gshizhi + 1
         End If
-        ' Only Izh(0) is tested here.
-        If Igh(2) = False And chong48 = False And chong68 = False And Izh(0) = False And StrWuXingGuanxi(StrDizhiWuXing(BaZi(8)), StrTianganWuXing(BaZi(7))) = "相克" Then
+        ' Only Izh(2) is tested here.
+        If Igh(2) = False And chong48 = False And chong68 = False And Izh(2) = False And StrWuXingGuanxi(StrDizhiWuXing(BaZi(8)), StrTianganWuXing(BaZi(7))) = "相克" Then
             gshigan = gshigan - 1
             gshizhi = gshizhi - 1
         End If
-        If Igh(2) = False And chong48 = False And chong68 = False And Izh(0) = False And StrWuXingGuanxi(StrDizhiWuXing(BaZi(8)), StrTianganWuXing(BaZi(7))) = "相生" Then
+        If Igh(2) = False And chong48 = False And chong68 = False And Izh(2) = False And StrWuXingGuanxi(StrDizhiWuXing(BaZi(8)), StrTianganWuXing(BaZi(7))) = "相生" Then
             gshigan = gshigan + 1
             gshizhi = gshizhi - 1
         End If
@@ -1139,12 +1139,12 @@ Module Module5
             gnianzhi = gnianzhi - 1
             gyuezhi = gyuezhi - 1
         End If
-        If BaZi(4) = "辰" And BaZi(6) = "辰" And BaZi(6) <> "子" And BaZi(2) <> "子" And Idzhshui(2) = False And Idzhshe(1) = False And chong46 = False _
+        If BaZi(4) = "辰" And BaZi(6) = "辰" And BaZi(8) <> "子" And BaZi(2) <> "子" And Idzhshui(2) = False And Idzhshe(1) = False And chong46 = False _
           And chong26 = False And chong48 = False And chong68 = False And Izh(0) = False And Izh(2) = False Then
             grizhi = grizhi - 1
             gyuezhi = gyuezhi - 1
         End If
-        If BaZi(6) = "辰" And BaZi(8) = "辰" And BaZi(6) <> "子" And Idzhshui(2) = False And Idzhshe(1) = False And chong46 = False _
+        If BaZi(6) = "辰" And BaZi(8) = "辰" And BaZi(4) <> "子" And Idzhshui(2) = False And Idzhshe(1) = False And chong46 = False _
           And chong26 = False And chong48 = False And Izh(1) = False Then
             grizhi = grizhi - 1
             gshizhi = gshizhi - 1
