@@ -129,7 +129,8 @@ Module Module6
                 RgDL = 7
                 Return True
             ElseIf d = "未" Or d = "辰" Or d = "丑" Then
-                ' This path returns True without assigning RgDL, so the earlier value stays.
+                ' This path returns True with the secondary score of 7.
+                RgDL = 7
                 Return True
             ElseIf d = "亥" Or d = "子" Or d = "寅" Or d = "卯" Or d = "巳" Or d = "午" Then
                 RgDL = ZCGY
