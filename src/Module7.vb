@@ -375,7 +375,7 @@ Module Module7
         ' And binds before Or, giving four groups. Each needs 食 in a stem or branch slot together
         ' with gbWchg of index 1, 2, 3 or 4 respectively. The second group tests LiuqinZ(1, 1)
         ' alone, with no LiuqinG term.
-        If ((LiuqinG(0) = "食" Or LiuqinZ(0, 1) = "食") And gbWchg(1)) Or LiuqinZ(1, 1) = "食" And gbWchg(2) Or ((LiuqinG(0) = "食" Or LiuqinZ(2, 1) = "食") And gbWchg(3)) Or ((LiuqinG(2) = "食" Or LiuqinZ(3, 1) = "食") And gbWchg(4)) Then gstrXingge_shensha = gstrXingge_shensha & "思维上乘，雄辩滔滔。" & vbCrLf + vbCrLf
+        If ((LiuqinG(0) = "食" Or LiuqinZ(0, 1) = "食") And gbWchg(1)) Or LiuqinZ(1, 1) = "食" And gbWchg(2) Or (LiuqinZ(2, 1) = "食" And gbWchg(3)) Or ((LiuqinG(2) = "食" Or LiuqinZ(3, 1) = "食") And gbWchg(4)) Then gstrXingge_shensha = gstrXingge_shensha & "思维上乘，雄辩滔滔。" & vbCrLf + vbCrLf
 
     End Sub
 
