@@ -542,7 +542,7 @@ Module Module8
         gsNlriye = ""
         Err().Number = 0
         ' The +1 counts the birth day itself, so someone born yesterday shows 2.
-        x = DateDiff(DateInterval.Day, New Date(Gyear, GMonth, GDay, 12, 14, 0), Today) + 1
+        x = DateDiff(DateInterval.Day, New Date(Gyear, GMonth, GDay), Today) + 1
         ' Weekday gives 1 for Sunday, so after the shift Monday is 1 and Sunday is 7.
         temp1 = Weekday(New Date(Gyear, GMonth, GDay, 12, 14, 0)) - 1
         If temp1 = 0 Then temp1 = 7
