@@ -125,7 +125,7 @@ Partial Class frmMain
                 ComboBoxCou.Items.Add("厦门市区")
                 ComboBoxCou.Items.Add("莆田市区")
                 ComboBoxCou.Items.Add("莆田仙游县")
-                ComboBoxCou.Items.Add("三明区市")
+                ComboBoxCou.Items.Add("三明市区")
                 ComboBoxCou.Items.Add("三明明溪县")
                 ComboBoxCou.Items.Add("三明清流县")
                 ComboBoxCou.Items.Add("三明宁化县")
