@@ -329,8 +329,6 @@ Partial Class frmMain
 
                 Me.ComboBoxCou.Text = "海口市"
 
-                Me.ComboBoxCou.Text = "海口"
-
             ' Same pattern as above. Some groups in this list use a prefecture prefix ending in 地区
             ' or 州 instead of a city name, and two entries end in 特区 rather than 县 or 市.
             Case "贵州"
