@@ -184,7 +184,7 @@ Partial Friend Class frmMain
             lngLocation = InStr(RtbPrintCtrl1.Text, dayun(0) & "：")
             If lngLocation <> 0 Then
                 RtbPrintCtrl1.SelectionStart = lngLocation - 1
-                If Len(DaYunshensha) >= 4 Then
+                If Len(DaYunshensha) >= 6 Then
                     RtbPrintCtrl1.SelectionLength = Len(DaYunshensha) - 6
                 Else
                     RtbPrintCtrl1.SelectionLength = 1
