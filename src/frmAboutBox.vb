@@ -37,7 +37,7 @@ Public NotInheritable Class frmAboutBox
     End Sub
 
     Private Sub LabelHttp_Click(ByVal sender As Object, ByVal e As EventArgs) Handles LabelHttp.Click
-        ShellExecute(Me.Handle.ToInt32(), "open", "http://www.software-vendor.example", Nothing, Nothing, 0)
+        ShellExecute(Me.Handle.ToInt32(), "open", "http://www.software-vendor.example", Nothing, Nothing, 1)
     End Sub
 
     Private Sub Label7_Click(sender As Object, e As EventArgs) Handles Label7.Click

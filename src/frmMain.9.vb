@@ -115,7 +115,7 @@ Partial Friend Class frmMain
         Dim lngReturn As Integer
         ' Opens the link with the shell's default handler for it. The form handle is passed as the
         ' owner window.
-        lngReturn = ShellExecute(Me.Handle.ToInt32, "open", "http://www.fortune-software.example", vbNullString, vbNullString, 0)
+        lngReturn = ShellExecute(Me.Handle.ToInt32, "open", "http://www.fortune-software.example", vbNullString, vbNullString, 1)
     End Sub
 
     Public Sub mnu_Client_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnu_Client.Click
