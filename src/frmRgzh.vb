@@ -53,7 +53,12 @@ Friend Class frmRgzh
       TxtYue.Text = "12"
       ' Stepping back from January goes to December of the previous year. At year 1 the year stays
       ' 1, so this shows December of year 1.
-      TxtNian.Text = CStr(CType(TxtNian.Text, Short) - 1)
+      Try
+        TxtNian.Text = CStr(CType(TxtNian.Text, Short) - 1)
+      Catch excep As Exception
+        Windows.Forms.MessageBox.Show("年份不对，重新输入。", Me.Text, MessageBoxButtons.OK)
+        Exit Sub
+      End Try
       If CDbl(TxtNian.Text) < 1 Then TxtNian.Text = CStr(1)
     End If
     cmdOk.PerformClick()
@@ -71,7 +76,12 @@ Friend Class frmRgzh
       TxtYue.Text = "1"
       ' Stepping past December goes to January of the next year. At year 5000 the year stays 5000,
       ' so this shows January of year 5000.
-      TxtNian.Text = CStr(CType(TxtNian.Text, Short) + 1)
+      Try
+        TxtNian.Text = CStr(CType(TxtNian.Text, Short) + 1)
+      Catch excep As Exception
+        Windows.Forms.MessageBox.Show("年份不对，重新输入。", Me.Text, MessageBoxButtons.OK)
+        Exit Sub
+      End Try
       If CDbl(TxtNian.Text) > 5000 Then TxtNian.Text = CStr(5000)
     End If
     cmdOk.PerformClick()

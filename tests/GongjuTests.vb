@@ -32,13 +32,17 @@ Public Class GongjuTests
 
     <Test> Public Sub Riganzhi_Yiyue_Gongyuan1800()
         Dim str2000 As String = "", str1800 As String = ""
-        Dakai(f.mnu_Riganzhi, Sub(frm)
-                                  Dim k As frmRgzh = CType(frm, frmRgzh)
-                                  k.TxtNian.Text = "2000" : k.TxtYue.Text = "1" : k.cmdOk.PerformClick()
-                                  str2000 = k.RichTextBox1.Text.Replace(vbCr, "")
-                                  k.TxtNian.Text = "1800" : k.cmdOk.PerformClick()
-                                  str1800 = k.RichTextBox1.Text.Replace(vbCr, "")
-                              End Sub)
+        Dim lstXiaoxi = Dakai(f.mnu_Riganzhi, Sub(frm)
+                                                  Dim k As frmRgzh = CType(frm, frmRgzh)
+                                                  k.TxtNian.Text = "2000" : k.TxtYue.Text = "1" : k.cmdOk.PerformClick()
+                                                  str2000 = k.RichTextBox1.Text.Replace(vbCr, "")
+                                                  k.TxtNian.Text = "1800" : k.cmdOk.PerformClick()
+                                                  str1800 = k.RichTextBox1.Text.Replace(vbCr, "")
+                                                  '年份空着时从一月翻到上个月：提示年份不对
+                                                  k.TxtNian.Text = ""
+                                                  GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(k.Label5, {EventArgs.Empty})
+                                              End Sub)
+        Assert.IsTrue(lstXiaoxi.Any(Function(s) s.Contains("年份不对")))
         '2000 年 1 月 1 日戊午，星期六（第六栏）；1800 年在 1863 年之前，1 日庚寅，星期三
         StringAssert.StartsWith(" 公元2000年(庚辰)1月", str2000)
         StringAssert.Contains(vbLf & New String(" "c, 40) & "1 戊午  2 己未" & vbLf, str2000)
