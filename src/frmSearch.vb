@@ -19,7 +19,7 @@ Friend Class frmSearch
 	End Sub
 	Private Sub txtReplaceText_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtReplaceText.KeyPress
 		Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-		If KeyAscii = 13 Then
+		If KeyAscii = 13 And cmdReplace.Enabled Then
 			cmdReplace_Click(cmdReplace, New System.EventArgs())
 		End If
 		eventArgs.KeyChar = Chr(KeyAscii)
@@ -28,7 +28,7 @@ Friend Class frmSearch
 		End If
 	End Sub
 	Private Sub cmdReplace_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdReplace.Click
-		If frmMain.RtbPrintCtrl1.SelectedText <> "" Then
+		If frmMain.RtbPrintCtrl1.SelectedText <> "" And frmMain.RtbPrintCtrl1.SelectedText = txtSearchText.Text Then
 			frmMain.RtbPrintCtrl1.SelectedText = txtReplaceText.Text
 		End If
 		cmdSearch_Click(cmdSearch, New System.EventArgs())
@@ -44,6 +44,7 @@ Friend Class frmSearch
 		txtReplaceText.Text = ""
 
         FoundPos = 0
+        gFirstTime = 1
         findNumber = 0
         txtSearchText.TabIndex = 0
 		cmdSearch.Enabled = False

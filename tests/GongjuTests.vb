@@ -118,6 +118,9 @@ Public Class GongjuTests
         f.RtbPrintCtrl1.Text = "乙丑 甲子 乙丑 甲子"
         f.Menu_Search.PerformClick()
         Dim k As frmSearch = Global.PaiBazi.My.MyProject.Forms.frmSearch
+        k.txtSearchText.Text = "乙丑"
+        k.cmdSearch.PerformClick()
+        Assert.AreEqual(0, f.RtbPrintCtrl1.SelectionStart)
         k.txtSearchText.Text = "甲子"
         k.cmdSearch.PerformClick()
         Assert.AreEqual(3, f.RtbPrintCtrl1.SelectionStart)
