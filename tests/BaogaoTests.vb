@@ -1,6 +1,6 @@
 Imports System.Linq
 
-'[report]：报告各段、三种排法、输入生日、命例
+'报告各段、三种排法、输入生日、命例
 <TestFixture, Apartment(Threading.ApartmentState.STA)>
 Public Class BaogaoTests
     Inherits ChengxuCeshi

@@ -1,6 +1,6 @@
 Imports System.Linq
 
-'[tools]：工具菜单的对话框、二十四孝图、八字图解、查找替换、打印
+'工具菜单的对话框、二十四孝图、八字图解、查找替换、打印
 <TestFixture, Apartment(Threading.ApartmentState.STA)>
 Public Class GongjuTests
     Inherits ChengxuCeshi

@@ -1,7 +1,7 @@
 Imports System.Linq
 Imports Microsoft.Win32
 
-'[records]：记录树、客户资料、抬头及结尾信息、排八字设置、启动密码、关于、注册
+'记录树、客户资料、抬头及结尾信息、排八字设置、启动密码、关于、注册
 <TestFixture, Apartment(Threading.ApartmentState.STA)>
 Public Class JiluTests
     Inherits ChengxuCeshi

@@ -1,6 +1,6 @@
 Imports System.Linq
 
-'[build] [data] [chart]：启动、日历数据、排盘
+'启动、日历数据、排盘
 <TestFixture, Apartment(Threading.ApartmentState.STA)>
 Public Class PaipanTests
     Inherits ChengxuCeshi
