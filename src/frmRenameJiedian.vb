@@ -3,7 +3,7 @@ Option Strict Off
 Option Explicit On
 Public Class frmRenameJiedian
     '******************************************************************
-    '给目录或客户节点重命名。调用者（frmMain.14.vb）打开前设置 gstrOldRename，
+    '给目录或客户节点重命名。调用者（frmMain.Jilu.vb）打开前设置 gstrOldRename，
     '关闭后读取 gstrRename 和 gintCancelRename（1 = 确定）。
     '******************************************************************
 

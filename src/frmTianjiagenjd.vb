@@ -3,7 +3,7 @@ Option Strict Off
 Option Explicit On
 Public Class frmTianjiagenjd
     '******************************************************************
-    '添加一个根节点（目录）。调用者（frmMain.14.vb）在本窗体关闭后读取
+    '添加一个根节点（目录）。调用者（frmMain.Jilu.vb）在本窗体关闭后读取
     'gstrGenjdName 和 gintCancelGenjd（1 = 确定）。
     '******************************************************************
 
