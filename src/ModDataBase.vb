@@ -405,9 +405,9 @@ Goodend:
         ' near 3.4 becomes 34. The first digit gives the liang, the second the qian.
         ccgind = CType((10) * dmgs, Short)
         gstrChenggugeShuju = vbCrLf & "袁天罡称骨算命：" & vbCrLf
-        zeroc = ArrNyue(CType(CType(Mid$(CType(ccgind, String), 1, 1), Short), Short))
+        zeroc = ArrNyue(CType(Mid$(CType(ccgind, String), 1, 1), Short))
         If Len(dmgs) > 1 Then
-            onec = ArrNyue(CType(CType(Mid$(CType(ccgind, String), 2, 1), Short), Short))
+            onec = ArrNyue(CType(Mid$(CType(ccgind, String), 2, 1), Short))
         Else
             onec = "零"
         End If

@@ -59,7 +59,7 @@ Friend Class frmRgzh
         Windows.Forms.MessageBox.Show("年份不对，重新输入。", Me.Text, MessageBoxButtons.OK)
         Exit Sub
       End Try
-      If CDbl(TxtNian.Text) < 1 Then TxtNian.Text = CStr(1)
+      If CDbl(TxtNian.Text) < 1 Then TxtNian.Text = "1"
     End If
     cmdOk.PerformClick()
   End Sub
@@ -82,7 +82,7 @@ Friend Class frmRgzh
         Windows.Forms.MessageBox.Show("年份不对，重新输入。", Me.Text, MessageBoxButtons.OK)
         Exit Sub
       End Try
-      If CDbl(TxtNian.Text) > 5000 Then TxtNian.Text = CStr(5000)
+      If CDbl(TxtNian.Text) > 5000 Then TxtNian.Text = "5000"
     End If
     cmdOk.PerformClick()
   End Sub
