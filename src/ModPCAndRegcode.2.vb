@@ -1,6 +1,5 @@
 Option Compare Text
-Module ModPCAndRegcode
-    Public gstrDataFileName As String
+Partial Module ModPCAndRegcode
     Public gstrPCNumber As String
     Public gstrZhucema As String
     Private pcNumFileName As String = "\mspcnumfirst.dll"

@@ -1,5 +1,5 @@
 Imports System.Management
-Module ModPCAndRegcode
+Partial Module ModPCAndRegcode
 
     ''' <summary>
     ''' Path of the Jet database file that every connection in ModDataBase opens.

@@ -1,9 +1,9 @@
 Option Compare Text
 Imports System.Data.OleDb
 
-Module ModTaiyangshi
+Partial Module ModTaiyangshi
     Public gbweizhishengfen As Boolean
-    Public GBJyear, GBJMonth, GBJDay, GBJHour, GBJMinute As Int16
+    Public GBJHour, GBJMinute As Int16
     Public GstrJingdu, GstrWeidu As String
     Public teststr As String
     Public Sub subChangetysh()

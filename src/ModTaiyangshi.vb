@@ -1,5 +1,5 @@
 Imports System.Data.OleDb
-Module ModTaiyangshi
+Partial Module ModTaiyangshi
     ''' <summary>
     ''' Solar year, month and day that TurnNongLitoGongli produces from a lunar date.
     ''' </summary>
