@@ -303,6 +303,28 @@ Module Module1
         Return ""
     End Function
 
+    '启动密码在注册表里只存‘PBKDF2$盐$散列’，不存明文；空密码仍存 ""（没有启动密码）。
+    '和原来的文本比较一样，不分大小写和全角半角。
+    Public Function funcMimaSanlie(ByVal strMima As String) As String
+        If strMima = "" Then Return ""
+        Dim bytYan(15) As Byte
+        Security.Cryptography.RandomNumberGenerator.Create().GetBytes(bytYan)
+        Return "PBKDF2$" & Convert.ToBase64String(bytYan) & "$" & funcMimaJisuan(strMima, bytYan)
+    End Function
+
+    '输入的密码与注册表里存的相符返回 True；旧版存的明文照旧按文本比较。
+    Public Function funcMimaDuibi(ByVal strMima As String, ByVal strCunchu As String) As Boolean
+        Dim strDuan() As String = Split(strCunchu, "$")
+        If UBound(strDuan) <> 2 OrElse strDuan(0) <> "PBKDF2" Then Return strMima = strCunchu
+        Return String.Equals(funcMimaJisuan(strMima, Convert.FromBase64String(strDuan(1))), strDuan(2), StringComparison.Ordinal)
+    End Function
+
+    Private Function funcMimaJisuan(ByVal strMima As String, ByVal bytYan() As Byte) As String
+        Using pbkdf2 As New Security.Cryptography.Rfc2898DeriveBytes(strMima.Normalize(System.Text.NormalizationForm.FormKC).ToUpperInvariant(), bytYan, 10000, Security.Cryptography.HashAlgorithmName.SHA256)
+            Return Convert.ToBase64String(pbkdf2.GetBytes(32))
+        End Using
+    End Function
+
     '验证注册码：与下次启动时 RegData.FuncReadRegFile 的检查相同
     Public Function yanzheng(ByVal jqm As String, ByVal zcm As String) As Boolean
         Try

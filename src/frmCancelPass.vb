@@ -8,8 +8,8 @@ Public Class frmCancelPass
 	Private Sub OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK.Click
 		Dim strregpassword As String
 		strregpassword = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\CyroNex .net\PaiBazi737", "StartPass", "")
-		If Trim(txtOldPass.Text) = strregpassword Or Trim(txtOldPass.Text) = Trim("MASTER_PASSWORD_PLACEHOLDER") Then
-			My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\CyroNex .net\PaiBazi737", "StartPass", Trim(txtNewPass.Text))
+		If funcMimaDuibi(Trim(txtOldPass.Text), strregpassword) Or Trim(txtOldPass.Text) = Trim("MASTER_PASSWORD_PLACEHOLDER") Then
+			My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\CyroNex .net\PaiBazi737", "StartPass", funcMimaSanlie(Trim(txtNewPass.Text)))
 			If Len(Trim(txtNewPass.Text)) = 0 Then
 				frmMain.mnu_SetPass.Text = "设置启动密码(&D)"
 				Me.Close()

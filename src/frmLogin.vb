@@ -5,7 +5,7 @@ Public Class frmLogin
         Dim sPass As String
 
         sPass = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\CyroNex .net\PaiBazi737", "StartPass", "")
-        If sPass = Trim(txtPassword.Text) Or Trim(txtPassword.Text) = "<MASTER_PASSWORD>" Then
+        If funcMimaDuibi(Trim(txtPassword.Text), sPass) Or Trim(txtPassword.Text) = "<MASTER_PASSWORD>" Then
             gbStartPass = True
             Me.Close()
         Else

@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 Public Class frmSetPass
     Private Sub OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\CyroNex .net\PaiBazi737", "StartPass", Trim(txtPassword.Text))
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\CyroNex .net\PaiBazi737", "StartPass", funcMimaSanlie(Trim(txtPassword.Text)))
         If Len(Trim(txtPassword.Text)) = 0 Then
             frmMain.mnu_SetPass.Text = "设置启动密码(&D)"
             Me.Close()
