@@ -439,15 +439,14 @@ Partial Class frmMain
                 ' The last part after "\" is the bare file name, e.g. "C:\x\A.B.rtf" gives
                 ' "A.B.rtf".
                 an = Split(Replace(My.Computer.FileSystem.GetFiles(KEHUJILUWENJIANJIA)(i), "/", "\"), "\", , CompareMethod.Text) 'Mono 下列出的路径用“/”分隔，先统一成“\”
-                ' "A.B.rtf" splits into {"A", "B", "rtf"}. bn(0) is the category and bn(1) the
-                ' client.
-                bn = Split(an(an.Length - 1), ".", , CompareMethod.Text)
+                ' The extension goes first, then only the first dot splits: "A.B.C.rtf" gives
+                ' {"A", "B.C"}. bn(0) is the category and bn(1) the client, dots included.
+                bn = Split(IO.Path.GetFileNameWithoutExtension(an(an.Length - 1)), ".", 2, CompareMethod.Text)
                 ' Under Option Compare Text this equality ignores case. Any file whose first
                 ' dot-part equals the category name must also have a second part, or bn(1) fails.
                 If daleiName = bn(0) Then
-                    ' The path is rebuilt from only the first two dot-parts. It names the same
-                    ' file only when the client part holds no dot, e.g. "A.B.C.rtf" would be
-                    ' rebuilt as "A.B.rtf".
+                    ' The path is rebuilt from the category and the whole client part, so it names
+                    ' the same file, e.g. "A.B.C.rtf".
                     danleixiaozu(n) = KEHUJILUWENJIANJIA & daleiName & "." & bn(1) & ".rtf" '将大类为daleiname的文件索引存在防止在danleixiaozu中
                     n = n + 1
                 End If

@@ -114,8 +114,8 @@ Partial Friend Class frmMain
                 Dim strnewfile(2000) As String '保存所有新文件名。
                 For intj = 0 To intWenjianshu - 1
                     Dim strlist() As String = Split(Replace(My.Computer.FileSystem.GetFiles(KEHUJILUWENJIANJIA)(intj), "/", "\"), "\") 'Mono 下列出的路径用“/”分隔，先统一成“\”
-                    ' "Category.Name.rtf" splits into Category, Name and rtf.
-                    Dim strlls() As String = Split(strlist(strlist.Length - 1), ".")
+                    ' "Category.Name.rtf" splits into Category and Name; a dot in the name stays in Name.
+                    Dim strlls() As String = Split(Path.GetFileNameWithoutExtension(strlist(strlist.Length - 1)), ".", 2)
                     If strold = strlls(0) Then
                         ' The old name carries the folder; the new one is a bare file name, which
                         ' is what RenameFile expects.

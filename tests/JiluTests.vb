@@ -73,6 +73,7 @@ Public Class JiluTests
         Paipan(f, "张三", 1990, 5, 20, 10, 30, True)
         f.TreeView1.SelectedNode = f.TreeView1.Nodes(0)
         f.ToolStripMenuItem16.PerformClick()
+        f.txtName.Text = "王.五" : f.ToolStripMenuItem16.PerformClick()
         Dim strXinming As String = "李四"
         Dim caozuo As Action(Of Form) = Sub(frm)
                                             Dim txt As TextBox = frm.Controls("txtName")
@@ -87,6 +88,7 @@ Public Class JiluTests
         strXinming = "" : Dakai(AddressOf f.AddGenjiedianAToolStripMenuItem.PerformClick, caozuo)
         Chongqi()
         Assert.AreEqual({"家人", "同学", "同事", "朋友", "客户", "其它", "新目录"}, f.TreeView1.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
+        Assert.IsTrue(File.Exists(Path.Combine(strMulu, "Kehujilu", "家人.王.五.rtf")))
         f.TreeView1.SelectedNode = Jiedian("家人.李四")
         Assert.IsEmpty(Dakai(AddressOf f.NToolStripMenuItemOpenfile.PerformClick))
         StringAssert.Contains("庚午", f.RtbPrintCtrl1.Text)
@@ -105,7 +107,9 @@ Public Class JiluTests
         Dakai(AddressOf f.ToolStripMenuItem17.PerformClick)
         Assert.IsFalse(File.Exists(Path.Combine(strMulu, "Kehujilu", "客户.张三.rtf")))
         f.TreeView1.SelectedNode = f.TreeView1.Nodes(1)
+        f.txtName.Text = "赵.六" : f.ToolStripMenuItem16.PerformClick()
         Dakai(AddressOf f.ToolStripMenuItem17.PerformClick)
+        Assert.IsFalse(File.Exists(Path.Combine(strMulu, "Kehujilu", "同学.赵.六.rtf")))
         Assert.IsEmpty(Dakai(AddressOf f.AddGenjiedianAToolStripMenuItem.PerformClick, Sub(frm)
                                                                                           frm.Controls("txtName").Text = "同学"
                                                                                           CType(frm.Controls("cmdOK"), Button).PerformClick()
@@ -210,6 +214,7 @@ Public Class JiluTests
                                                         sm.txtPassword.Text = "qingmu"
                                                         sm.cmdOK.PerformClick()
                                                     End Sub)
+        StringAssert.DoesNotContain("qingmu", CStr(Registry.GetValue("HKEY_CURRENT_USER\Software\CyroNex .net\PaiBazi737", "StartPass", "")))
         Dim bDenglu As Boolean = False
         gbStartPass = False
         Dakai(AddressOf Chongqi, Sub(frm)
