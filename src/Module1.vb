@@ -304,7 +304,7 @@ Module Module1
     End Function
 
     '启动密码在注册表里只存‘PBKDF2$盐$散列’，不存明文；空密码仍存 ""（没有启动密码）。
-    '和原来的文本比较一样，不分大小写和全角半角。
+    '比较时与 Option Compare Text 一样，不分大小写和全角半角。
     Public Function funcMimaSanlie(ByVal strMima As String) As String
         If strMima = "" Then Return ""
         Dim bytYan(15) As Byte
@@ -312,7 +312,7 @@ Module Module1
         Return "PBKDF2$" & Convert.ToBase64String(bytYan) & "$" & funcMimaJisuan(strMima, bytYan)
     End Function
 
-    '输入的密码与注册表里存的相符返回 True；旧版存的明文照旧按文本比较。
+    '输入的密码与注册表里存的相符返回 True；存的若是明文（不是‘PBKDF2$’开头），照旧按文本比较。
     Public Function funcMimaDuibi(ByVal strMima As String, ByVal strCunchu As String) As Boolean
         Dim strDuan() As String = Split(strCunchu, "$")
         If UBound(strDuan) <> 2 OrElse strDuan(0) <> "PBKDF2" Then Return strMima = strCunchu
